@@ -4,8 +4,9 @@
 Public Class Info
 
     Private Sub Info_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        lblProduct.Text = My.Application.Info.ProductName
-        lblVersion.Text = "Version " & My.Application.Info.Version.ToString
+        Dim assembly As New ApplicationServices.AssemblyInfo(GetType(Info).Assembly)
+        lblProduct.Text = assembly.ProductName
+        lblVersion.Text = "Version " & assembly.Version.ToString
     End Sub
 
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
