@@ -5,4 +5,11 @@ set -eu
 top=$(cd "$(dirname "$0")" && pwd)
 export MONO_IOMAP=all
 export WUAPI_CATALOGUE=${WUAPI_CATALOGUE:-$top/stubs/WUApiLib/catalogue.xml}
-exec mono "$top/src/bin/Debug/net48/WindowsPatchLoader.exe"
+# The patch-catalogue and download servers: the stand-in serves PATCH_FOLDER on 127.0.0.1, and the
+# program reaches it as its HTTP proxy, so the addresses in the code stay as written.
+export PATCH_FOLDER=${PATCH_FOLDER:-$top/stubs/PatchServer/files}
+port=${PATCH_PORT:-8089}
+mono "$top/stubs/bin/PatchServer.exe" "$PATCH_FOLDER" "$port" &
+trap 'kill $!' EXIT
+export http_proxy=http://127.0.0.1:$port/
+mono "$top/src/bin/Debug/net48/WindowsPatchLoader.exe"

@@ -53,7 +53,7 @@ Public Class Main
         cancellation = True
         While (Not _Thread Is Nothing) AndAlso _Thread.IsAlive
             Application.DoEvents()
-            _Thread.Join()
+            _Thread.Join(100)
         End While
         Me.Dispose()
     End Sub
@@ -94,8 +94,10 @@ Public Class Main
             Dim folder As String = ToolStripLocation.Text
             If CBool(MainDataGridView(0, i).Value) = True Then
                 If Not File.Exists(filepath) OrElse MainDataGridView.Rows(i).DefaultCellStyle.BackColor <> Color.LightGreen Then
-                    MainDataGridView.Rows(i).Selected = True
-                    If MainDataGridView.Rows(i).Displayed = False Then MainDataGridView.FirstDisplayedScrollingRowIndex = MainDataGridView.Rows(i).Index
+                    OnUiThread(Sub()
+                        MainDataGridView.Rows(i).Selected = True
+                        If MainDataGridView.Rows(i).Displayed = False Then MainDataGridView.FirstDisplayedScrollingRowIndex = MainDataGridView.Rows(i).Index
+                    End Sub)
 
                     filename = MainDataGridView(7, i).Value.ToString
                     counter += 1
@@ -119,17 +121,19 @@ Public Class Main
                         req = System.Net.WebRequest.Create(url)
                         response = req.GetResponse()
                         responseStream = response.GetResponseStream()
-                        reader = New BinaryReader(responseStream)
+                        reader = New BinaryReader(New BufferedStream(responseStream))
                         target = New FileStream(filepath, FileMode.Create)
 
 
                         ' Long names are cut to 59 characters plus "...", so the label never shows
                         ' more than 62 characters of the name.
-                        If filename.Length > 62 Then
-                            ToolStripLabel2.Text = "Downloading " & filename.Substring(0, 59) & "...  (" & counter & "/" & downloadlist & ")"
-                        Else
-                            ToolStripLabel2.Text = "Downloading " & filename & "  (" & counter & "/" & downloadlist & ")"
-                        End If
+                        OnUiThread(Sub()
+                            If filename.Length > 62 Then
+                                ToolStripLabel2.Text = "Downloading " & filename.Substring(0, 59) & "...  (" & counter & "/" & downloadlist & ")"
+                            Else
+                                ToolStripLabel2.Text = "Downloading " & filename & "  (" & counter & "/" & downloadlist & ")"
+                            End If
+                        End Sub)
 
                         ' Reads exactly ContentLength bytes and checks the cancel flag before
                         ' every byte. A cancel therefore stops within one byte.
@@ -142,7 +146,9 @@ Public Class Main
                                 target.Close()
                                 response.Close()
                                 My.Computer.FileSystem.DeleteFile(target.Name)
-                                ToolStripProgressBar1.Value = 0
+                                OnUiThread(Sub()
+                                    ToolStripProgressBar1.Value = 0
+                                End Sub)
                                 Exit Sub
                             End If
                             ' cumulative holds the bytes of earlier files, so the overall bar
@@ -150,23 +156,31 @@ Public Class Main
                             ' total and 50 already written, the bar shows 25.
                             totaldownloadedbytes = cumulative + total
                             target.WriteByte(reader.ReadByte())
-                            If cumulativetotal <> 0 Then
-                                Dim percentage As Integer = CInt(100.0 / cumulativetotal * totaldownloadedbytes)
-                                If percentage > 100 Then
-                                    MessageBox.Show("FATAL ERROR")
-                                    Stop
-                                    percentage = 100
-                                End If
-                                ToolStripProgressBar2.Value = percentage
+                            ' Only a byte that moves a bar goes to the UI thread; setting a bar to
+                            ' its current value does nothing anyway.
+                            If CInt(100.0 / response.ContentLength * total) <> ToolStripProgressBar1.Value OrElse (cumulativetotal <> 0 AndAlso CInt(100.0 / cumulativetotal * totaldownloadedbytes) <> ToolStripProgressBar2.Value) Then
+                                OnUiThread(Sub()
+                                    If cumulativetotal <> 0 Then
+                                        Dim percentage As Integer = CInt(100.0 / cumulativetotal * totaldownloadedbytes)
+                                        If percentage > 100 Then
+                                            MessageBox.Show("FATAL ERROR")
+                                            Stop
+                                            percentage = 100
+                                        End If
+                                        ToolStripProgressBar2.Value = percentage
+                                    End If
+                                    ' Per-file bar. For example, byte 250 of a 1000-byte response gives
+                                    ' 25.
+                                    ToolStripProgressBar1.Value = CInt(100.0 / response.ContentLength * total)
+                                End Sub)
                             End If
-                            ' Per-file bar. For example, byte 250 of a 1000-byte response gives
-                            ' 25.
-                            ToolStripProgressBar1.Value = CInt(100.0 / response.ContentLength * total)
                         Next
 
                         cumulative = totaldownloadedbytes
                         ' The header shows the files and bytes still remaining after this one.
-                        If cumulativetotal <> 0 Then MainDataGridView.Columns(7).HeaderText = "Updates: " & downloadlist - counter & "/" & MainDataGridView.Rows.Count & "   (" & Updates.GetFileSize(cumulativetotal - totaldownloadedbytes) & ")"
+                        OnUiThread(Sub()
+                            If cumulativetotal <> 0 Then MainDataGridView.Columns(7).HeaderText = "Updates: " & downloadlist - counter & "/" & MainDataGridView.Rows.Count & "   (" & Updates.GetFileSize(cumulativetotal - totaldownloadedbytes) & ")"
+                        End Sub)
                         target.Flush()
                         target.Close()
                         response.Close()
@@ -177,26 +191,39 @@ Public Class Main
                 ' Runs for every checked row, whether it was fetched now, skipped as present or
                 ' failed. The row is unchecked, and its colour decides whether the next run skips
                 ' it.
-                MainDataGridView(0, i).Value = False
-                ' The filter Tag is "Superseded" only after a superseded scan, catalogue list or
-                ' export.
-                If FilterToolStripMenuItem.Tag Is "Superseded" Then
-                    MainDataGridView.Rows(i).DefaultCellStyle.BackColor = Color.Orange
-                Else
-                    MainDataGridView.Rows(i).DefaultCellStyle.BackColor = Color.LightGreen
-                End If
+                OnUiThread(Sub()
+                    MainDataGridView(0, i).Value = False
+                    ' The filter Tag is "Superseded" only after a superseded scan, catalogue list or
+                    ' export.
+                    If FilterToolStripMenuItem.Tag Is "Superseded" Then
+                        MainDataGridView.Rows(i).DefaultCellStyle.BackColor = Color.Orange
+                    Else
+                        MainDataGridView.Rows(i).DefaultCellStyle.BackColor = Color.LightGreen
+                    End If
+                End Sub)
             End If
         Next
 
-        MainDataGridView.Enabled = True
-        ToolStripMenu.Enabled = True
-        ToolStripSearchUpdates.Enabled = True
-        ToolStripBrowse.Enabled = True
-        ToolStripCancel.Enabled = False
-        ToolStripProgressBar1.Value = 0
-        ToolStripProgressBar2.Value = 0
-        ToolStripLabel2.Text = "Ready"
+        OnUiThread(Sub()
+            MainDataGridView.Enabled = True
+            ToolStripMenu.Enabled = True
+            ToolStripSearchUpdates.Enabled = True
+            ToolStripBrowse.Enabled = True
+            ToolStripCancel.Enabled = False
+            ToolStripProgressBar1.Value = 0
+            ToolStripProgressBar2.Value = 0
+            ToolStripLabel2.Text = "Ready"
+        End Sub)
 
+    End Sub
+
+    ''' <summary>
+    ''' Runs a change of the controls on the thread that owns them. The download thread changes
+    ''' them through it, because Mono's controls break when another thread changes them; the
+    ''' waits in the cancel and closing handlers let it through while they poll the thread.
+    ''' </summary>
+    Private Sub OnUiThread(ByVal action As MethodInvoker)
+        Me.Invoke(action)
     End Sub
 
     ''' <summary>
@@ -439,7 +466,7 @@ Public Class Main
         cancellation = True
         While (Not _Thread Is Nothing) AndAlso _Thread.IsAlive
             Application.DoEvents()
-            _Thread.Join()
+            _Thread.Join(100)
         End While
         MenuManagement(True, "Ready")
         ToolStripCancel.Enabled = False

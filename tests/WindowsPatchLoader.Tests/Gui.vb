@@ -81,7 +81,9 @@ Friend Module Gui
                 ElseIf TypeOf dialog Is FolderBrowserDialog Then
                     CType(dialog, FolderBrowserDialog).SelectedPath = answer(0)
                 Else
+                    ' Mono's file dialog takes the names as if typed; closed this way it keeps them.
                     GetType(FileDialog).GetField("fileNames", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(dialog, answer)
+                    GetType(FileDialog).GetField("disable_form_closed_event", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(dialog, True)
                 End If
                 form.DialogResult = DialogResult.OK
             ElseIf Other IsNot Nothing AndAlso Other(form) Then
