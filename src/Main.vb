@@ -706,7 +706,7 @@ Public Class Main
                 resultpath = My.Computer.FileSystem.CombinePath(Path.GetDirectoryName(selectFile.FileName), "WindowsPatchLoader\nvidia")
                 ' The "e" command extracts without folder paths, so every file lands directly in
                 ' resultpath. That is why GetFiles below needs no recursion.
-                myargs = "e " & Chr(34) & selectFile.FileName & Chr(34) & " -o" & Chr(34) & resultpath & Chr(34) & " Display.Driver\*.* -y"
+                myargs = "e " & Chr(34) & selectFile.FileName & Chr(34) & " -o" & Chr(34) & resultpath & Chr(34) & " " & Chr(34) & "Display.Driver\*.*" & Chr(34) & " -y"
                 My.Computer.FileSystem.CreateDirectory(resultpath)
                 ProcessRun(myfile, myargs)
 
@@ -735,7 +735,7 @@ Public Class Main
                     End Select
                 Next
 
-                Process.Start("explorer.exe", resultpath)
+                Process.Start("explorer.exe", Chr(34) & resultpath & Chr(34))
 
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
@@ -778,7 +778,7 @@ Public Class Main
             ToolStripProgressBar1.Value = 0
             ToolStripProgressBar2.Value = 0
 
-            Process.Start("explorer.exe", resultpath)
+            Process.Start("explorer.exe", Chr(34) & resultpath & Chr(34))
         End If
         MenuManagement(True, "Ready")
     End Sub
@@ -805,7 +805,7 @@ Public Class Main
                 My.Computer.FileSystem.CreateDirectory(resultpath)
                 ProcessRun(myfile, myargs)
 
-                Process.Start("explorer.exe", resultpath)
+                Process.Start("explorer.exe", Chr(34) & resultpath & Chr(34))
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
             End Try
@@ -846,7 +846,7 @@ Public Class Main
             ToolStripProgressBar1.Value = 0
             ToolStripProgressBar2.Value = 0
 
-            Process.Start("explorer.exe", resultpath)
+            Process.Start("explorer.exe", Chr(34) & resultpath & Chr(34))
         End If
         MenuManagement(True, "Ready")
     End Sub

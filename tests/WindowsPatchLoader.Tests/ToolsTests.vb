@@ -1,0 +1,96 @@
+''' <summary>The Tools menu's unpackers (bundled 7za, expand.exe, explorer.exe) and the Exclude entry.</summary>
+Public Class ToolsTests
+
+    ''' <summary>A new folder holding the given files (name, content).</summary>
+    Private Shared Function Folder(ParamArray files As String()) As String
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "wpl-" & Guid.NewGuid().ToString("N"))
+        For index = 0 To files.Length - 1 Step 2
+            Directory.CreateDirectory(IO.Path.GetDirectoryName(IO.Path.Combine(path, files(index))))
+            File.WriteAllText(IO.Path.Combine(path, files(index)), files(index + 1))
+        Next
+        Return path
+    End Function
+
+    ''' <summary>Runs a packer (gcab, 7za) in the folder.</summary>
+    Private Shared Sub Pack(folder As String, program As String, args As String)
+        Using proc = Process.Start(New ProcessStartInfo(program, args) With {.WorkingDirectory = folder, .UseShellExecute = False, .RedirectStandardOutput = True})
+            proc.StandardOutput.ReadToEnd()
+            proc.WaitForExit()
+            Assert.Equal(0, proc.ExitCode)
+        End Using
+    End Sub
+
+    Private Shared Function Names(folder As String) As String()
+        Return Directory.GetFiles(folder).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(n) n).ToArray()
+    End Function
+
+    Private Shared Sub Click(item As Func(Of ToolStripMenuItem), ParamArray files As String())
+        Gui.Files.Enqueue(files)
+        Gui.Run(Sub()
+                    Gui.Main.Show()
+                    item().PerformClick()
+                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MsuCab_ExtractsTheWindowsCabinetsOfEverySelectedPackage()
+        Dim dir = Folder("Windows6.1-KB1-x64.cab", "one", "Windows8-RT-KB2-x86.cab", "two", "WSUSSCAN.cab", "scan", "KB1.xml", "xml")
+        Pack(dir, "gcab", "-c -z Windows6.1-KB1-x64.msu Windows6.1-KB1-x64.cab WSUSSCAN.cab KB1.xml")
+        Pack(dir, "gcab", "-c Windows8-RT-KB2-x86.msu Windows8-RT-KB2-x86.cab WSUSSCAN.cab")
+        Click(Function() Gui.Main.ToolsMSUCABToolStripMenuItem, Path.Combine(dir, "Windows6.1-KB1-x64.msu"), Path.Combine(dir, "Windows8-RT-KB2-x86.msu"))
+        Dim result = Path.Combine(dir, "WindowsPatchLoader", "MSU_CAB")
+        Assert.Equal({"Windows6.1-KB1-x64.cab", "Windows8-RT-KB2-x86.cab"}, Names(result))
+        Assert.Equal("one", File.ReadAllText(Path.Combine(result, "Windows6.1-KB1-x64.cab")))
+        Gui.Run(Sub() Assert.Equal("Ready", Gui.Main.ToolStripLabel2.Text))
+    End Sub
+
+    <Fact>
+    Public Sub CabMsp_ExtractsThePatchFiles()
+        Dim dir = Folder("office-kb3.msp", "patch", "readme.txt", "text")
+        Pack(dir, "gcab", "-c -z office.cab office-kb3.msp readme.txt")
+        Click(Function() Gui.Main.ToolsCABMSPToolStripMenuItem, Path.Combine(dir, "office.cab"))
+        Assert.Equal({"office-kb3.msp"}, Names(Path.Combine(dir, "WindowsPatchLoader", "CAB_MSP")))
+    End Sub
+
+    <Fact>
+    Public Sub NVidiaDriver_ExtractsTheDriverAndExpandsItsCompressedFiles()
+        Dim dir = Folder("Display.Driver/nvlddmkm.sys", "driver", "Display.Driver/nvapi.dll", "library", "Display.Driver/setup.cfg", "config", "readme.txt", "other")
+        Pack(Path.Combine(dir, "Display.Driver"), "gcab", "-c -z nvlddmkm.sy_ nvlddmkm.sys")
+        Pack(Path.Combine(dir, "Display.Driver"), "gcab", "-c -z nvapi.dl_ nvapi.dll")
+        File.Delete(Path.Combine(dir, "Display.Driver", "nvlddmkm.sys"))
+        File.Delete(Path.Combine(dir, "Display.Driver", "nvapi.dll"))
+        Pack(dir, "7za", "a -t7z driver.exe Display.Driver readme.txt")
+        Click(Function() Gui.Main.ToolsNVidiaDriverToolStripMenuItem, Path.Combine(dir, "driver.exe"))
+        Dim result = Path.Combine(dir, "WindowsPatchLoader", "nvidia")
+        Assert.Equal({"nvapi.dll", "nvlddmkm.sys", "setup.cfg"}, Names(result))
+        Assert.Equal("driver", File.ReadAllText(Path.Combine(result, "nvlddmkm.sys")))
+    End Sub
+
+    <Fact>
+    Public Sub ExeCab_ExtractsTheWindowsCabinets()
+        Dim dir = Folder("Windows6.1-KB4-x64.cab", "cab", "setup.ini", "ini")
+        Pack(dir, "7za", "a -t7z package.exe Windows6.1-KB4-x64.cab setup.ini")
+        Click(Function() Gui.Main.ToolsEXECABToolStripMenuItem, Path.Combine(dir, "package.exe"))
+        Assert.Equal({"Windows6.1-KB4-x64.cab"}, Names(Path.Combine(dir, "WindowsPatchLoader", "EXE_CAB")))
+    End Sub
+
+    <Fact>
+    Public Sub Exclude_AddsTheNameOnceAndGreysTheRow()
+        File.Delete("exclude.txt")
+        Repository.Dat("windows8.1.dat", "windows8.1-kb99-x64.msu", "x64", 5, "windows8.1-kb98-x64.msu", "x64", 5)
+        Gui.Messages.Clear()
+        Gui.Run(Sub()
+                    Gui.Main.Show()
+                    Gui.Main.Windows81X64ToolStripMenuItem.PerformClick()
+                    Gui.Main.MainDataGridView.CurrentCell = Gui.Main.MainDataGridView(7, 0)
+                    Gui.Main.ExcludeToolStripMenuItem.PerformClick()
+                    Assert.Equal(Color.LightGray, Gui.Main.MainDataGridView.Rows(0).DefaultCellStyle.BackColor)
+                    Gui.Main.ExcludeToolStripMenuItem.PerformClick()
+                    Gui.Main.AllUpdatesToolStripMenuItem.PerformClick()
+                    Assert.Equal({Color.LightGray, Color.Empty}, Gui.Main.MainDataGridView.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.DefaultCellStyle.BackColor))
+                    Assert.False(CBool(Gui.Main.MainDataGridView(0, 0).Value))
+                End Sub)
+        Assert.Equal("windows8.1-kb99-x64" & vbCrLf, File.ReadAllText("exclude.txt"))
+        Assert.Equal({"windows8.1-kb99-x64 is already exists"}, Gui.Messages)
+    End Sub
+End Class
