@@ -210,9 +210,10 @@ Public Class Integration
 
         If OFD.ShowDialog = Windows.Forms.DialogResult.OK Then
             For Each item In OFD.FileNames
+                ' Only as many values as the list has columns: Mono's Rows.Add throws on more.
                 Dim AvailableItem = FindItem(dgv, item)
                 If AvailableItem = False Then
-                    dgv.Rows.Add(dgv.Rows.Count + 1, item, typ)
+                    dgv.Rows.Add(New Object() {dgv.Rows.Count + 1, item, typ}.Take(dgv.ColumnCount).ToArray())
                 End If
             Next
 
@@ -236,7 +237,7 @@ Public Class Integration
                 ' scans all of it. Two files from one folder give a single row.
                 Dim AvailableItem = FindItem(dgv, System.IO.Path.GetDirectoryName(item))
                 If AvailableItem = False Then
-                    dgv.Rows.Add(dgv.Rows.Count + 1, System.IO.Path.GetDirectoryName(item), typ)
+                    dgv.Rows.Add(New Object() {dgv.Rows.Count + 1, System.IO.Path.GetDirectoryName(item), typ}.Take(dgv.ColumnCount).ToArray())
                 End If
             Next
 
@@ -287,10 +288,11 @@ Public Class Integration
         PanelFinish.Hide()
 
         ' Designer panels are placeholders sized 100x100. The shown panel fills the area right of
-        ' the 180-wide navigator and below the 70-high banner: 180+604=784 and 70+492=562,
-        ' matching the client size.
-        panel.Location = New Point(180, 70)
-        panel.Size = New Size(604, 492)
+        ' the navigator and below the banner: at the designer's scale 180,70 and 604x492, since
+        ' 180+604=784 and 70+492=562 match the client size. Mono scales the form up, so the area
+        ' is taken from the scaled navigator, banner and client size.
+        panel.Location = New Point(PanelNavigator.Right, PanelBanner.Bottom)
+        panel.Size = New Size(ClientSize.Width - PanelNavigator.Right, ClientSize.Height - PanelBanner.Bottom)
         panel.Visible = True
     End Sub
 

@@ -68,11 +68,14 @@ Friend Module Gui
 
     Private Sub Answer(sender As Object, e As EventArgs)
         For Each form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not form.Visible OrElse Not form.Modal OrElse form.DialogResult <> DialogResult.None Then Continue For
-            If form.GetType().Name = "MessageBoxForm" Then
+            If Not form.Visible OrElse Not form.Modal Then Continue For
+            Dim answered = form.DialogResult <> DialogResult.None
+            If form.GetType().Name = "MessageBoxForm" AndAlso Not answered Then
                 Messages.Add(CStr(form.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form)))
-                form.DialogResult = DialogResult.OK
-            ElseIf form.GetType().Name = "DialogForm" Then
+                ' Posted, so that a message box of another thread wakes up to it.
+                Dim box = form
+                form.BeginInvoke(New MethodInvoker(Sub() box.DialogResult = DialogResult.OK))
+            ElseIf form.GetType().Name = "DialogForm" AndAlso Not answered Then
                 Dim dialog = form.GetType().GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form)
                 Dim answer = If(Files.Count > 0, Files.Dequeue(), Nothing)
                 If answer Is Nothing Then
@@ -86,7 +89,7 @@ Friend Module Gui
                     GetType(FileDialog).GetField("disable_form_closed_event", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(dialog, True)
                 End If
                 form.DialogResult = DialogResult.OK
-            ElseIf Other IsNot Nothing AndAlso Other(form) Then
+            ElseIf form.GetType().Assembly IsNot GetType(Form).Assembly AndAlso Other IsNot Nothing AndAlso Other(form) Then
                 Other = Nothing
             End If
         Next
