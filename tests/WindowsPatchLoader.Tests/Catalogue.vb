@@ -2,12 +2,10 @@ Imports System.Xml.Linq
 
 ''' <summary>Writes the catalogue that the Windows Update stand-in reads, in a new folder of its own.</summary>
 Friend Module Catalogue
-    Friend Function Write(Optional updates As XElement = Nothing) As String
-        Dim folder = Path.Combine(Path.GetTempPath(), "wpl-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(folder)
+    Friend Function Write() As String
+        Dim folder = Repository.Folder()
         Dim file = Path.Combine(folder, "catalogue.xml")
-        If updates Is Nothing Then updates = Standard()
-        updates.Save(file)
+        Standard().Save(file)
         Environment.SetEnvironmentVariable("WUAPI_CATALOGUE", file)
         Return folder
     End Function

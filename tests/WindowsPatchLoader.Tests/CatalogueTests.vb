@@ -133,8 +133,7 @@ Public Class CatalogueTests
 
     <Fact>
     Public Sub Browse_SetsTheDownloadFolderAndListsItsFiles()
-        Dim folder = Path.Combine(Path.GetTempPath(), "wpl-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(folder)
+        Dim folder = Repository.Folder()
         File.WriteAllText(Path.Combine(folder, "windows6.1-kb3-x64.cab"), New String("x"c, 20))
         Gui.Files.Enqueue({folder})
         Gui.Run(Sub()

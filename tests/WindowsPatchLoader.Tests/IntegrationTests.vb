@@ -5,15 +5,6 @@ Imports Wizard = WindowsPatchLoader.Integration
 ''' <summary>The Integration wizard: its lists, the summary and Integrate.</summary>
 Public Class IntegrationTests
 
-    Private Shared Function Folder(ParamArray files As String()) As String
-        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "wpl-" & Guid.NewGuid().ToString("N"))
-        For Each file In files
-            Directory.CreateDirectory(IO.Path.GetDirectoryName(IO.Path.Combine(path, file)))
-            IO.File.WriteAllText(IO.Path.Combine(path, file), file)
-        Next
-        Return path
-    End Function
-
     Private Shared Function Column(grid As DataGridView, index As Integer) As String()
         Return grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(index).Value.ToString).ToArray()
     End Function
@@ -44,7 +35,7 @@ Public Class IntegrationTests
 
     <Fact>
     Public Sub Lists_AddNoDuplicatesRenumberAndTakeOneInternetExplorer()
-        Dim source = Folder("sources/install.wim"), files = Folder("u1.msu", "u2.msu", "d1/a.inf", "d1/a.sys", "d2/b.inf", "ie11.msu", "ie-patch.msu")
+        Dim source = Repository.Folder("sources/install.wim"), files = Repository.Folder("u1.msu", "u2.msu", "d1/a.inf", "d1/a.sys", "d2/b.inf", "ie11.msu", "ie-patch.msu")
         Dim f = Function(name As String) Path.Combine(files, name)
         InWizard(Sub(wizard)
                      Assert.False(Gui.Main.Visible)
@@ -96,10 +87,9 @@ Public Class IntegrationTests
 
     <Fact>
     Public Sub Integrate_BuildsTheWorkFolderAndPrepareScript()
-        Dim source = Folder("sources/install.wim", "boot/etfsboot.com", "efi/microsoft/boot/efisys.bin")
-        Dim files = Folder("u1.msu", "u2.cab", "d1/a.inf", "d1/a.sys", "d2/b.inf", "ie11.msu", "ie-patch.msu", "ie-lp.msu")
-        Dim temp = Folder()
-        Directory.CreateDirectory(temp)
+        Dim source = Repository.Folder("sources/install.wim", "boot/etfsboot.com", "efi/microsoft/boot/efisys.bin")
+        Dim files = Repository.Folder("u1.msu", "u2.cab", "d1/a.inf", "d1/a.sys", "d2/b.inf", "ie11.msu", "ie-patch.msu", "ie-lp.msu")
+        Dim temp = Repository.Folder()
         Dim f = Function(name As String) Path.Combine(files, name)
         InWizard(Sub(wizard)
                      Gui.Files.Enqueue({source})

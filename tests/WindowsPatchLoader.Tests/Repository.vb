@@ -24,11 +24,20 @@ Friend Module Repository
         Write(Catalog & file, lines.ToString)
     End Sub
 
+    ''' <summary>A new folder holding the given files (each holds its own name).</summary>
+    Friend Function Folder(ParamArray files As String()) As String
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "wpl-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(path)
+        For Each file In files
+            Directory.CreateDirectory(IO.Path.GetDirectoryName(IO.Path.Combine(path, file)))
+            IO.File.WriteAllText(IO.Path.Combine(path, file), file)
+        Next
+        Return path
+    End Function
+
     ''' <summary>A new empty download folder, set in the Main form as if browsed to.</summary>
     Friend Function NewLocation() As String
-        Dim folder = Path.Combine(Path.GetTempPath(), "wpl-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(folder)
-        Gui.Main.ToolStripLocation.Text = folder
-        Return folder
+        Gui.Main.ToolStripLocation.Text = Folder()
+        Return Gui.Main.ToolStripLocation.Text
     End Function
 End Module

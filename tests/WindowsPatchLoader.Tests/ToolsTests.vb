@@ -1,16 +1,6 @@
 ''' <summary>The Tools menu's unpackers (bundled 7za, expand.exe, explorer.exe) and the Exclude entry.</summary>
 Public Class ToolsTests
 
-    ''' <summary>A new folder holding the given files (name, content).</summary>
-    Private Shared Function Folder(ParamArray files As String()) As String
-        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "wpl-" & Guid.NewGuid().ToString("N"))
-        For index = 0 To files.Length - 1 Step 2
-            Directory.CreateDirectory(IO.Path.GetDirectoryName(IO.Path.Combine(path, files(index))))
-            File.WriteAllText(IO.Path.Combine(path, files(index)), files(index + 1))
-        Next
-        Return path
-    End Function
-
     ''' <summary>Runs a packer (gcab, 7za) in the folder.</summary>
     Private Shared Sub Pack(folder As String, program As String, args As String)
         Using proc = Process.Start(New ProcessStartInfo(program, args) With {.WorkingDirectory = folder, .UseShellExecute = False, .RedirectStandardOutput = True})
@@ -34,19 +24,19 @@ Public Class ToolsTests
 
     <Fact>
     Public Sub MsuCab_ExtractsTheWindowsCabinetsOfEverySelectedPackage()
-        Dim dir = Folder("Windows6.1-KB1-x64.cab", "one", "Windows8-RT-KB2-x86.cab", "two", "WSUSSCAN.cab", "scan", "KB1.xml", "xml")
+        Dim dir = Repository.Folder("Windows6.1-KB1-x64.cab", "Windows8-RT-KB2-x86.cab", "WSUSSCAN.cab", "KB1.xml")
         Pack(dir, "gcab", "-c -z Windows6.1-KB1-x64.msu Windows6.1-KB1-x64.cab WSUSSCAN.cab KB1.xml")
         Pack(dir, "gcab", "-c Windows8-RT-KB2-x86.msu Windows8-RT-KB2-x86.cab WSUSSCAN.cab")
         Click(Function() Gui.Main.ToolsMSUCABToolStripMenuItem, Path.Combine(dir, "Windows6.1-KB1-x64.msu"), Path.Combine(dir, "Windows8-RT-KB2-x86.msu"))
         Dim result = Path.Combine(dir, "WindowsPatchLoader", "MSU_CAB")
         Assert.Equal({"Windows6.1-KB1-x64.cab", "Windows8-RT-KB2-x86.cab"}, Names(result))
-        Assert.Equal("one", File.ReadAllText(Path.Combine(result, "Windows6.1-KB1-x64.cab")))
+        Assert.Equal("Windows6.1-KB1-x64.cab", File.ReadAllText(Path.Combine(result, "Windows6.1-KB1-x64.cab")))
         Gui.Run(Sub() Assert.Equal("Ready", Gui.Main.ToolStripLabel2.Text))
     End Sub
 
     <Fact>
     Public Sub CabMsp_ExtractsThePatchFiles()
-        Dim dir = Folder("office-kb3.msp", "patch", "readme.txt", "text")
+        Dim dir = Repository.Folder("office-kb3.msp", "readme.txt")
         Pack(dir, "gcab", "-c -z office.cab office-kb3.msp readme.txt")
         Click(Function() Gui.Main.ToolsCABMSPToolStripMenuItem, Path.Combine(dir, "office.cab"))
         Assert.Equal({"office-kb3.msp"}, Names(Path.Combine(dir, "WindowsPatchLoader", "CAB_MSP")))
@@ -54,7 +44,7 @@ Public Class ToolsTests
 
     <Fact>
     Public Sub NVidiaDriver_ExtractsTheDriverAndExpandsItsCompressedFiles()
-        Dim dir = Folder("Display.Driver/nvlddmkm.sys", "driver", "Display.Driver/nvapi.dll", "library", "Display.Driver/setup.cfg", "config", "readme.txt", "other")
+        Dim dir = Repository.Folder("Display.Driver/nvlddmkm.sys", "Display.Driver/nvapi.dll", "Display.Driver/setup.cfg", "readme.txt")
         Pack(Path.Combine(dir, "Display.Driver"), "gcab", "-c -z nvlddmkm.sy_ nvlddmkm.sys")
         Pack(Path.Combine(dir, "Display.Driver"), "gcab", "-c -z nvapi.dl_ nvapi.dll")
         File.Delete(Path.Combine(dir, "Display.Driver", "nvlddmkm.sys"))
@@ -63,12 +53,12 @@ Public Class ToolsTests
         Click(Function() Gui.Main.ToolsNVidiaDriverToolStripMenuItem, Path.Combine(dir, "driver.exe"))
         Dim result = Path.Combine(dir, "WindowsPatchLoader", "nvidia")
         Assert.Equal({"nvapi.dll", "nvlddmkm.sys", "setup.cfg"}, Names(result))
-        Assert.Equal("driver", File.ReadAllText(Path.Combine(result, "nvlddmkm.sys")))
+        Assert.Equal("Display.Driver/nvlddmkm.sys", File.ReadAllText(Path.Combine(result, "nvlddmkm.sys")))
     End Sub
 
     <Fact>
     Public Sub ExeCab_ExtractsTheWindowsCabinets()
-        Dim dir = Folder("Windows6.1-KB4-x64.cab", "cab", "setup.ini", "ini")
+        Dim dir = Repository.Folder("Windows6.1-KB4-x64.cab", "setup.ini")
         Pack(dir, "7za", "a -t7z package.exe Windows6.1-KB4-x64.cab setup.ini")
         Click(Function() Gui.Main.ToolsEXECABToolStripMenuItem, Path.Combine(dir, "package.exe"))
         Assert.Equal({"Windows6.1-KB4-x64.cab"}, Names(Path.Combine(dir, "WindowsPatchLoader", "EXE_CAB")))
