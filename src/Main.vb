@@ -121,6 +121,7 @@ Public Class Main
                         req = System.Net.WebRequest.Create(url)
                         response = req.GetResponse()
                         responseStream = response.GetResponseStream()
+                        ' Buffered, because Mono reads a response stream slowly byte by byte.
                         reader = New BinaryReader(New BufferedStream(responseStream))
                         target = New FileStream(filepath, FileMode.Create)
 

@@ -15,7 +15,7 @@ Public Class CatalogueTests
     Private Shared Function Download() As String
         Dim folder = ListWindows7()
         Gui.Main.ToolStripDownload.PerformClick()
-        Gui.WaitFor(Function() Not Gui.Main.ToolStripCancel.Enabled)
+        Gui.WaitFor(Function() Gui.Main.ToolStripLabel2.Text = "Ready")
         Return folder
     End Function
 
@@ -68,7 +68,7 @@ Public Class CatalogueTests
                     Gui.Main.ToolStripDownload.PerformClick()
                     Gui.WaitFor(Function()
                                     bars = {bars(0) OrElse Gui.Main.ToolStripProgressBar1.Value > 0, bars(1) OrElse Gui.Main.ToolStripProgressBar2.Value > 0}
-                                    Return Not Gui.Main.ToolStripCancel.Enabled
+                                    Return Gui.Main.ToolStripLabel2.Text = "Ready"
                                 End Function)
                     Assert.Equal({True, True}, bars)
                     Assert.Equal({300000L, 20L, 5L}, {"windows6.1-kb2-x64.msu", "windows6.1-kb3-x64.cab", "windows6.1-kb4-x64.exe"}.Select(Function(n) New FileInfo(Path.Combine(folder, n)).Length))
@@ -92,9 +92,25 @@ Public Class CatalogueTests
                     Repository.NewLocation()
                     Gui.Main.Win7SupersededToolStripMenuItem.PerformClick()
                     Gui.Main.ToolStripDownload.PerformClick()
-                    Gui.WaitFor(Function() Not Gui.Main.ToolStripCancel.Enabled)
+                    Gui.WaitFor(Function() Gui.Main.ToolStripLabel2.Text = "Ready")
                     Assert.Equal({Color.Orange, Color.Orange}, Colours())
                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Download_MissingFileShowsTheServersErrorAndGoesOn()
+        Repository.Dat("winvista.dat", "windows6.0-kb9-x86.msu", "x86", 10, "windows6.0-kb10-x86.msu", "x86", 10)
+        File.Delete(Path.Combine(Environment.GetEnvironmentVariable("PATCH_FOLDER"), Repository.Download.Replace("http://", ""), "windows6.0-kb9-x86.msu"))
+        Gui.Messages.Clear()
+        Gui.Run(Sub()
+                    Gui.Main.Show()
+                    Dim folder = Repository.NewLocation()
+                    Gui.Main.WindowsVistaX86allToolStripMenuItem.PerformClick()
+                    Gui.Main.ToolStripDownload.PerformClick()
+                    Gui.WaitFor(Function() Gui.Main.ToolStripLabel2.Text = "Ready")
+                    Assert.Equal({"windows6.0-kb10-x86.msu"}, Directory.GetFiles(folder).Select(Function(f) Path.GetFileName(f)))
+                End Sub)
+        Assert.Contains("(404) Not Found", Assert.Single(Gui.Messages))
     End Sub
 
     <Fact>
