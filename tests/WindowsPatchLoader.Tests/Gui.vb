@@ -45,6 +45,15 @@ Friend Module Gui
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
+    ''' <summary>Shows the Main form and clicks the menu item; a file dialog it opens gets the files.</summary>
+    Friend Sub Click(item As Func(Of ToolStripMenuItem), ParamArray files As String())
+        If files.Length > 0 Then Gui.Files.Enqueue(files)
+        Run(Sub()
+                Main.Show()
+                item().PerformClick()
+            End Sub)
+    End Sub
+
     ''' <summary>Lets the UI thread handle its messages until the condition holds (at most 30 seconds).</summary>
     Friend Sub WaitFor(condition As Func(Of Boolean))
         Dim until = Date.Now.AddSeconds(30)

@@ -14,20 +14,12 @@ Public Class ToolsTests
         Return Directory.GetFiles(folder).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(n) n).ToArray()
     End Function
 
-    Private Shared Sub Click(item As Func(Of ToolStripMenuItem), ParamArray files As String())
-        Gui.Files.Enqueue(files)
-        Gui.Run(Sub()
-                    Gui.Main.Show()
-                    item().PerformClick()
-                End Sub)
-    End Sub
-
     <Fact>
     Public Sub MsuCab_ExtractsTheWindowsCabinetsOfEverySelectedPackage()
         Dim dir = Repository.Folder("Windows6.1-KB1-x64.cab", "Windows8-RT-KB2-x86.cab", "WSUSSCAN.cab", "KB1.xml")
         Pack(dir, "gcab", "-c -z Windows6.1-KB1-x64.msu Windows6.1-KB1-x64.cab WSUSSCAN.cab KB1.xml")
         Pack(dir, "gcab", "-c Windows8-RT-KB2-x86.msu Windows8-RT-KB2-x86.cab WSUSSCAN.cab")
-        Click(Function() Gui.Main.ToolsMSUCABToolStripMenuItem, Path.Combine(dir, "Windows6.1-KB1-x64.msu"), Path.Combine(dir, "Windows8-RT-KB2-x86.msu"))
+        Gui.Click(Function() Gui.Main.ToolsMSUCABToolStripMenuItem, Path.Combine(dir, "Windows6.1-KB1-x64.msu"), Path.Combine(dir, "Windows8-RT-KB2-x86.msu"))
         Dim result = Path.Combine(dir, "WindowsPatchLoader", "MSU_CAB")
         Assert.Equal({"Windows6.1-KB1-x64.cab", "Windows8-RT-KB2-x86.cab"}, Names(result))
         Assert.Equal("Windows6.1-KB1-x64.cab", File.ReadAllText(Path.Combine(result, "Windows6.1-KB1-x64.cab")))
@@ -38,7 +30,7 @@ Public Class ToolsTests
     Public Sub CabMsp_ExtractsThePatchFiles()
         Dim dir = Repository.Folder("office-kb3.msp", "readme.txt")
         Pack(dir, "gcab", "-c -z office.cab office-kb3.msp readme.txt")
-        Click(Function() Gui.Main.ToolsCABMSPToolStripMenuItem, Path.Combine(dir, "office.cab"))
+        Gui.Click(Function() Gui.Main.ToolsCABMSPToolStripMenuItem, Path.Combine(dir, "office.cab"))
         Assert.Equal({"office-kb3.msp"}, Names(Path.Combine(dir, "WindowsPatchLoader", "CAB_MSP")))
     End Sub
 
@@ -50,7 +42,7 @@ Public Class ToolsTests
         File.Delete(Path.Combine(dir, "Display.Driver", "nvlddmkm.sys"))
         File.Delete(Path.Combine(dir, "Display.Driver", "nvapi.dll"))
         Pack(dir, "7za", "a -t7z driver.exe Display.Driver readme.txt")
-        Click(Function() Gui.Main.ToolsNVidiaDriverToolStripMenuItem, Path.Combine(dir, "driver.exe"))
+        Gui.Click(Function() Gui.Main.ToolsNVidiaDriverToolStripMenuItem, Path.Combine(dir, "driver.exe"))
         Dim result = Path.Combine(dir, "WindowsPatchLoader", "nvidia")
         Assert.Equal({"nvapi.dll", "nvlddmkm.sys", "setup.cfg"}, Names(result))
         Assert.Equal("Display.Driver/nvlddmkm.sys", File.ReadAllText(Path.Combine(result, "nvlddmkm.sys")))
@@ -60,7 +52,7 @@ Public Class ToolsTests
     Public Sub ExeCab_ExtractsTheWindowsCabinets()
         Dim dir = Repository.Folder("Windows6.1-KB4-x64.cab", "setup.ini")
         Pack(dir, "7za", "a -t7z package.exe Windows6.1-KB4-x64.cab setup.ini")
-        Click(Function() Gui.Main.ToolsEXECABToolStripMenuItem, Path.Combine(dir, "package.exe"))
+        Gui.Click(Function() Gui.Main.ToolsEXECABToolStripMenuItem, Path.Combine(dir, "package.exe"))
         Assert.Equal({"Windows6.1-KB4-x64.cab"}, Names(Path.Combine(dir, "WindowsPatchLoader", "EXE_CAB")))
     End Sub
 

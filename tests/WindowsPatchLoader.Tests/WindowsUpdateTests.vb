@@ -7,13 +7,6 @@ Public Class WindowsUpdateTests
         GetType(DataGridView).GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Gui.Main.MainDataGridView, {args})
     End Sub
 
-    Private Shared Sub Search(item As Func(Of ToolStripMenuItem))
-        Gui.Run(Sub()
-                    Gui.Main.Show()
-                    item().PerformClick()
-                End Sub)
-    End Sub
-
     <Fact>
     Public Sub Start_AddsAndRegistersTheServiceThenReportsItEnabled()
         Dim folder = Catalogue.Write()
@@ -32,7 +25,7 @@ Public Class WindowsUpdateTests
     <Fact>
     Public Sub WindowsUpdate_ListsTheUpdatesToInstallAndFillsTheCategoryMenu()
         Catalogue.Write()
-        Search(Function() Gui.Main.WindowsUpdateToolStripMenuItem)
+        Gui.Click(Function() Gui.Main.WindowsUpdateToolStripMenuItem)
         Gui.Run(Sub()
                     Assert.Equal({"windows8.1-kb1000001-x64.msu", "windows8.1-kb1000003-x64.cab", "windows8.1-kb1000003-x64-express.exe", "Net Driver_netdriver_0000000000000000000000000000000000000007.cab"}, Catalogue.Listed())
                     Assert.Equal("Updates: 4/4   (11.23 KB)", Gui.Main.MainDataGridView.Columns(7).HeaderText)
@@ -46,14 +39,14 @@ Public Class WindowsUpdateTests
     <Fact>
     Public Sub InstalledUpdates_ListsTheInstalledSoftware()
         Catalogue.Write()
-        Search(Function() Gui.Main.InstalledUpdatesToolStripMenuItem)
+        Gui.Click(Function() Gui.Main.InstalledUpdatesToolStripMenuItem)
         Gui.Run(Sub() Assert.Equal({"office2013sp1-kb1000005-x86.exe"}, Catalogue.Listed()))
     End Sub
 
     <Fact>
     Public Sub SupersededUpdates_ListsOnlyTheSupersededOnes()
         Catalogue.Write()
-        Search(Function() Gui.Main.SupersededUpdatesToolStripMenuItem)
+        Gui.Click(Function() Gui.Main.SupersededUpdatesToolStripMenuItem)
         Gui.Run(Sub() Assert.Equal({"windows8.1-kb1000002-x64.cab"}, Catalogue.Listed()))
     End Sub
 
@@ -62,18 +55,18 @@ Public Class WindowsUpdateTests
         Dim folder = Catalogue.Write()
         File.Delete(Path.Combine(folder, "catalogue.xml"))
         Gui.Messages.Clear()
-        Search(Function() Gui.Main.WindowsUpdateToolStripMenuItem)
+        Gui.Click(Function() Gui.Main.WindowsUpdateToolStripMenuItem)
         Gui.Run(Sub() Assert.Empty(Catalogue.Listed()))
         Assert.Contains("catalogue.xml", Assert.Single(Gui.Messages))
         Catalogue.Standard().Save(Path.Combine(folder, "catalogue.xml"))
-        Search(Function() Gui.Main.WindowsUpdateToolStripMenuItem)
+        Gui.Click(Function() Gui.Main.WindowsUpdateToolStripMenuItem)
         Gui.Run(Sub() Assert.Equal(4, Catalogue.Listed().Count))
     End Sub
 
     <Fact>
     Public Sub Filters_ListTheChosenPartOfTheResults()
         Catalogue.Write()
-        Search(Function() Gui.Main.WindowsUpdateToolStripMenuItem)
+        Gui.Click(Function() Gui.Main.WindowsUpdateToolStripMenuItem)
         Gui.Run(Sub()
                     Gui.Main.CabinetFilescabToolStripMenuItem.PerformClick()
                     Assert.Equal({"windows8.1-kb1000003-x64.cab", "Net Driver_netdriver_0000000000000000000000000000000000000007.cab"}, Catalogue.Listed())
@@ -95,7 +88,7 @@ Public Class WindowsUpdateTests
     <Fact>
     Public Sub Grid_ChecksAndUnchecksRowsAndCountsThemInTheHeader()
         Catalogue.Write()
-        Search(Function() Gui.Main.WindowsUpdateToolStripMenuItem)
+        Gui.Click(Function() Gui.Main.WindowsUpdateToolStripMenuItem)
         Gui.Run(Sub()
                     Dim grid = Gui.Main.MainDataGridView
                     Raise("OnCellContentClick", New DataGridViewCellEventArgs(0, 0))
