@@ -2,7 +2,8 @@
 ' download servers. It listens on 127.0.0.1 only and takes the requests that the program sends to
 ' it as its HTTP proxy (http_proxy), whose request line holds the absolute address. It answers
 ' each GET of http://<host>/<path> with the file <folder>/<host>/<path> and its Content-Length,
-' or with 404 when there is no such file.
+' or with 404 when there is no such file, and closes the connection (Mono's clients keep it
+' unless Proxy-Connection says close).
 ' Usage: mono PatchServer.exe <folder> [port, default 8089]
 Imports System.IO
 Imports System.Net
@@ -44,7 +45,7 @@ Module PatchServer
                 Using body As Stream = If(found, IO.File.OpenRead(file), New MemoryStream(Text.Encoding.ASCII.GetBytes("Not found: " & request(1))))
                     Dim header = Text.Encoding.ASCII.GetBytes(If(found, "HTTP/1.1 200 OK", "HTTP/1.1 404 Not Found") & vbCrLf &
                         "Content-Type: application/octet-stream" & vbCrLf & "Content-Length: " & body.Length & vbCrLf &
-                        "Connection: close" & vbCrLf & vbCrLf)
+                        "Connection: close" & vbCrLf & "Proxy-Connection: close" & vbCrLf & vbCrLf)
                     stream.Write(header, 0, header.Length)
                     body.CopyTo(stream)
                 End Using
