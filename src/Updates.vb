@@ -247,6 +247,7 @@ Public Class Updates
 
     ' Param: superseded
     Public Shared Sub PatchList(ByVal sys As String, ByVal arch As String, Optional ByVal param As String = "")
+        UpdatesList = New List(Of Updates)
         Dim Counter As Integer
         Dim patches As String()
         Dim WebTool As New WebClient
@@ -292,7 +293,6 @@ Public Class Updates
             WebTool.Dispose()
         End Try
 
-        UpdatesList = New List(Of Updates)
         patches = Split(domainfile, vbLf)
         Counter = 0
         Array.Sort(patches)

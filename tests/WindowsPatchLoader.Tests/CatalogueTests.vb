@@ -48,13 +48,13 @@ Public Class CatalogueTests
     End Sub
 
     <Fact>
-    Public Sub Catalog_MissingFileShowsTheServersErrorAndKeepsTheList()
+    Public Sub Catalog_MissingFileShowsTheServersErrorAndEmptiesTheList()
         Gui.Run(Sub() ListWindows7())
         File.Delete(Path.Combine(Environment.GetEnvironmentVariable("PATCH_FOLDER"), Repository.Catalog, "winxp.dat"))
         Gui.Messages.Clear()
         Gui.Run(Sub()
                     Gui.Main.WindowsXPToolStripMenuItem.PerformClick()
-                    Assert.Equal(3, Catalogue.Listed().Count)
+                    Assert.Empty(Catalogue.Listed())
                     Assert.Equal("Ready", Gui.Main.ToolStripLabel2.Text)
                 End Sub)
         Assert.Contains("404", Assert.Single(Gui.Messages))
