@@ -6,7 +6,7 @@ top=$(cd "$(dirname "$0")" && pwd)
 export MONO_IOMAP=all
 export WUAPI_CATALOGUE=${WUAPI_CATALOGUE:-$top/stubs/WUApiLib/catalogue.xml}
 # The Windows tools: expand.exe where Mono looks for C:\Windows\System32\expand.exe, and the
-# explorer.exe and desktop opener (xdg-open) stand-ins on PATH.
+# explorer.exe stand-in on PATH.
 mkdir -p /Windows/System32
 ln -sf "$top/stubs/bin/expand.exe" /Windows/System32/expand.exe
 export PATH=$top/stubs/opener:$top/stubs/bin:$PATH
