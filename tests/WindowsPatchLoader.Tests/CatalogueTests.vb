@@ -50,7 +50,7 @@ Public Class CatalogueTests
     <Fact>
     Public Sub Catalog_MissingFileShowsTheServersErrorAndEmptiesTheList()
         Gui.Run(Sub() ListWindows7())
-        File.Delete(Path.Combine(Environment.GetEnvironmentVariable("PATCH_FOLDER"), Repository.Catalog, "winxp.dat"))
+        File.Delete(Repository.Served(Repository.Catalog & "winxp.dat"))
         Gui.Messages.Clear()
         Gui.Run(Sub()
                     Gui.Main.WindowsXPToolStripMenuItem.PerformClick()
@@ -100,7 +100,7 @@ Public Class CatalogueTests
     <Fact>
     Public Sub Download_MissingFileShowsTheServersErrorAndGoesOn()
         Repository.Dat("winvista.dat", "windows6.0-kb9-x86.msu", "x86", 10, "windows6.0-kb10-x86.msu", "x86", 10)
-        File.Delete(Path.Combine(Environment.GetEnvironmentVariable("PATCH_FOLDER"), Repository.Download.Replace("http://", ""), "windows6.0-kb9-x86.msu"))
+        File.Delete(Repository.Served(Repository.Download & "windows6.0-kb9-x86.msu"))
         Gui.Messages.Clear()
         Gui.Run(Sub()
                     Gui.Main.Show()
@@ -108,7 +108,7 @@ Public Class CatalogueTests
                     Gui.Main.WindowsVistaX86allToolStripMenuItem.PerformClick()
                     Gui.Main.ToolStripDownload.PerformClick()
                     Gui.WaitFor(Function() Gui.Main.ToolStripLabel2.Text = "Ready")
-                    Assert.Equal({"windows6.0-kb10-x86.msu"}, Directory.GetFiles(folder).Select(Function(f) Path.GetFileName(f)))
+                    Assert.Equal({"windows6.0-kb10-x86.msu"}, Repository.Names(folder))
                 End Sub)
         Assert.Contains("(404) Not Found", Assert.Single(Gui.Messages))
     End Sub
@@ -211,7 +211,7 @@ Public Class CatalogueTests
                     Assert.True(File.Exists(Path.Combine(folder, "windows6.1-kb3-x64.cab")))
                     Gui.Main.ToolsCleanUpToolStripMenuItem.PerformClick()
                     Assert.Equal(Path.Combine(folder, "cleanup_updates"), Gui.Main.ToolStripLocation.Text.Replace("\", "/"))
-                    Assert.Equal({"windows6.1-kb2-x64.msu", "windows6.1-kb3-x64.cab"}, Directory.GetFiles(Gui.Main.ToolStripLocation.Text).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(n) n))
+                    Assert.Equal({"windows6.1-kb2-x64.msu", "windows6.1-kb3-x64.cab"}, Repository.Names(Gui.Main.ToolStripLocation.Text))
                     Assert.True(File.Exists(Path.Combine(folder, "windows6.1-kb4-x64.exe")))
                     Assert.Equal({Color.LightGreen, Color.LightGreen, Color.Empty}, Colours())
                 End Sub)

@@ -6,8 +6,13 @@ Friend Module Repository
     Friend Const Catalog As String = "downloads.patchrepo.example/"
     Friend Const Download As String = "http://download.windowsupdate.com/msdownload/"
 
+    ''' <summary>The file that the stand-in serves for the address.</summary>
+    Friend Function Served(address As String) As String
+        Return Path.Combine(Environment.GetEnvironmentVariable("PATCH_FOLDER"), address.Replace("http://", ""))
+    End Function
+
     Friend Sub Write(address As String, content As String)
-        Dim file = Path.Combine(Environment.GetEnvironmentVariable("PATCH_FOLDER"), address.Replace("http://", ""))
+        Dim file = Served(address)
         Directory.CreateDirectory(Path.GetDirectoryName(file))
         IO.File.WriteAllText(file, content)
     End Sub
@@ -33,6 +38,11 @@ Friend Module Repository
             IO.File.WriteAllText(IO.Path.Combine(path, file), file)
         Next
         Return path
+    End Function
+
+    ''' <summary>The names of the folder's files, sorted.</summary>
+    Friend Function Names(folder As String) As String()
+        Return Directory.GetFiles(folder).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(n) n).ToArray()
     End Function
 
     ''' <summary>A new empty download folder, set in the Main form as if browsed to.</summary>

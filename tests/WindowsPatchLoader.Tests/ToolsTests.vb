@@ -10,10 +10,6 @@ Public Class ToolsTests
         End Using
     End Sub
 
-    Private Shared Function Names(folder As String) As String()
-        Return Directory.GetFiles(folder).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(n) n).ToArray()
-    End Function
-
     <Fact>
     Public Sub MsuCab_ExtractsTheWindowsCabinetsOfEverySelectedPackage()
         Dim dir = Repository.Folder("Windows6.1-KB1-x64.cab", "Windows8-RT-KB2-x86.cab", "WSUSSCAN.cab", "KB1.xml")
@@ -21,7 +17,7 @@ Public Class ToolsTests
         Pack(dir, "gcab", "-c Windows8-RT-KB2-x86.msu Windows8-RT-KB2-x86.cab WSUSSCAN.cab")
         Gui.Click(Function() Gui.Main.ToolsMSUCABToolStripMenuItem, Path.Combine(dir, "Windows6.1-KB1-x64.msu"), Path.Combine(dir, "Windows8-RT-KB2-x86.msu"))
         Dim result = Path.Combine(dir, "WindowsPatchLoader", "MSU_CAB")
-        Assert.Equal({"Windows6.1-KB1-x64.cab", "Windows8-RT-KB2-x86.cab"}, Names(result))
+        Assert.Equal({"Windows6.1-KB1-x64.cab", "Windows8-RT-KB2-x86.cab"}, Repository.Names(result))
         Assert.Equal("Windows6.1-KB1-x64.cab", File.ReadAllText(Path.Combine(result, "Windows6.1-KB1-x64.cab")))
         Gui.Run(Sub() Assert.Equal("Ready", Gui.Main.ToolStripLabel2.Text))
     End Sub
@@ -31,7 +27,7 @@ Public Class ToolsTests
         Dim dir = Repository.Folder("office-kb3.msp", "readme.txt")
         Pack(dir, "gcab", "-c -z office.cab office-kb3.msp readme.txt")
         Gui.Click(Function() Gui.Main.ToolsCABMSPToolStripMenuItem, Path.Combine(dir, "office.cab"))
-        Assert.Equal({"office-kb3.msp"}, Names(Path.Combine(dir, "WindowsPatchLoader", "CAB_MSP")))
+        Assert.Equal({"office-kb3.msp"}, Repository.Names(Path.Combine(dir, "WindowsPatchLoader", "CAB_MSP")))
     End Sub
 
     <Fact>
@@ -44,7 +40,7 @@ Public Class ToolsTests
         Pack(dir, "7za", "a -t7z driver.exe Display.Driver readme.txt")
         Gui.Click(Function() Gui.Main.ToolsNVidiaDriverToolStripMenuItem, Path.Combine(dir, "driver.exe"))
         Dim result = Path.Combine(dir, "WindowsPatchLoader", "nvidia")
-        Assert.Equal({"nvapi.dll", "nvlddmkm.sys", "setup.cfg"}, Names(result))
+        Assert.Equal({"nvapi.dll", "nvlddmkm.sys", "setup.cfg"}, Repository.Names(result))
         Assert.Equal("Display.Driver/nvlddmkm.sys", File.ReadAllText(Path.Combine(result, "nvlddmkm.sys")))
     End Sub
 
@@ -53,7 +49,7 @@ Public Class ToolsTests
         Dim dir = Repository.Folder("Windows6.1-KB4-x64.cab", "setup.ini")
         Pack(dir, "7za", "a -t7z package.exe Windows6.1-KB4-x64.cab setup.ini")
         Gui.Click(Function() Gui.Main.ToolsEXECABToolStripMenuItem, Path.Combine(dir, "package.exe"))
-        Assert.Equal({"Windows6.1-KB4-x64.cab"}, Names(Path.Combine(dir, "WindowsPatchLoader", "EXE_CAB")))
+        Assert.Equal({"Windows6.1-KB4-x64.cab"}, Repository.Names(Path.Combine(dir, "WindowsPatchLoader", "EXE_CAB")))
     End Sub
 
     <Fact>
