@@ -23,6 +23,17 @@ Public Class CatalogueTests
         Return Gui.Main.MainDataGridView.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.DefaultCellStyle.BackColor).ToList()
     End Function
 
+    ''' <summary>Lists one 40 MB Windows 8 x64 update, starts its download and returns its file once written to.</summary>
+    Private Shared Function StartLargeDownload(name As String) As String
+        Repository.Dat("windows8.dat", name, "x64", 40000000)
+        Gui.Main.Show()
+        Dim partialFile = Path.Combine(Repository.NewLocation(), name)
+        Gui.Main.Windows8X64ToolStripMenuItem.PerformClick()
+        Gui.Main.ToolStripDownload.PerformClick()
+        Gui.WaitFor(Function() File.Exists(partialFile) AndAlso Gui.Main.ToolStripProgressBar1.Value > 0)
+        Return partialFile
+    End Function
+
     <Fact>
     Public Sub Catalog_EveryMenuItemListsItsSystemAndArchitecture()
         Dim items As New Dictionary(Of String, Func(Of ToolStripMenuItem)) From {
@@ -115,13 +126,8 @@ Public Class CatalogueTests
 
     <Fact>
     Public Sub Download_CancelStopsAndDeletesThePartialFile()
-        Repository.Dat("windows8.dat", "windows8-kb7-x64.msu", "x64", 40000000)
         Gui.Run(Sub()
-                    Gui.Main.Show()
-                    Dim partialFile = Path.Combine(Repository.NewLocation(), "windows8-kb7-x64.msu")
-                    Gui.Main.Windows8X64ToolStripMenuItem.PerformClick()
-                    Gui.Main.ToolStripDownload.PerformClick()
-                    Gui.WaitFor(Function() File.Exists(partialFile) AndAlso Gui.Main.ToolStripProgressBar1.Value > 0)
+                    Dim partialFile = StartLargeDownload("windows8-kb7-x64.msu")
                     Gui.Main.ToolStripCancel.PerformClick()
                     Assert.False(File.Exists(partialFile))
                     Assert.True(Gui.Main.ToolStripDownload.Enabled)
@@ -133,13 +139,8 @@ Public Class CatalogueTests
 
     <Fact>
     Public Sub Download_ClosingTheWindowEndsItCleanly()
-        Repository.Dat("windows8.dat", "windows8-kb8-x64.msu", "x64", 40000000)
         Gui.Run(Sub()
-                    Gui.Main.Show()
-                    Dim partialFile = Path.Combine(Repository.NewLocation(), "windows8-kb8-x64.msu")
-                    Gui.Main.Windows8X64ToolStripMenuItem.PerformClick()
-                    Gui.Main.ToolStripDownload.PerformClick()
-                    Gui.WaitFor(Function() File.Exists(partialFile))
+                    Dim partialFile = StartLargeDownload("windows8-kb8-x64.msu")
                     Dim main = Gui.Main
                     main.Close()
                     Assert.True(main.IsDisposed)
