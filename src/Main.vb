@@ -92,6 +92,7 @@ Public Class Main
         For i As Integer = 0 To MainDataGridView.Rows.Count - 1
             Dim filepath As String = ToolStripLocation.Text & "\" & MainDataGridView(7, i).Value.ToString
             Dim folder As String = ToolStripLocation.Text
+            Dim failed As Boolean = False
             If CBool(MainDataGridView(0, i).Value) = True Then
                 If Not File.Exists(filepath) OrElse MainDataGridView.Rows(i).DefaultCellStyle.BackColor <> Color.LightGreen Then
                     OnUiThread(Sub()
@@ -102,6 +103,8 @@ Public Class Main
                     filename = MainDataGridView(7, i).Value.ToString
                     counter += 1
                     Dim url As String = MainDataGridView(8, i).Value.ToString
+                    Dim response As System.Net.WebResponse = Nothing
+                    Dim target As FileStream = Nothing
 
                     Try
                         If Not IsInsideFolder(folder, filepath) Then
@@ -113,10 +116,8 @@ Public Class Main
                         End If
 
                         Dim req As System.Net.WebRequest
-                        Dim response As System.Net.WebResponse
                         Dim responseStream As Stream
                         Dim reader As BinaryReader
-                        Dim target As FileStream
 
                         req = System.Net.WebRequest.Create(url)
                         response = req.GetResponse()
@@ -159,13 +160,13 @@ Public Class Main
                             target.WriteByte(reader.ReadByte())
                             ' Only a byte that moves a bar goes to the UI thread; setting a bar to
                             ' its current value does nothing anyway.
-                            If CInt(100.0 / response.ContentLength * total) <> ToolStripProgressBar1.Value OrElse (cumulativetotal <> 0 AndAlso CInt(100.0 / cumulativetotal * totaldownloadedbytes) <> ToolStripProgressBar2.Value) Then
+                            If CInt(100.0 / response.ContentLength * total) <> ToolStripProgressBar1.Value OrElse (cumulativetotal <> 0 AndAlso Math.Min(CInt(100.0 / cumulativetotal * totaldownloadedbytes), 100) <> ToolStripProgressBar2.Value) Then
                                 OnUiThread(Sub()
                                     If cumulativetotal <> 0 Then
                                         Dim percentage As Integer = CInt(100.0 / cumulativetotal * totaldownloadedbytes)
+                                        ' Files larger than listed take the overall bar past 100;
+                                        ' it then stays full.
                                         If percentage > 100 Then
-                                            MessageBox.Show("FATAL ERROR")
-                                            Stop
                                             percentage = 100
                                         End If
                                         ToolStripProgressBar2.Value = percentage
@@ -186,19 +187,24 @@ Public Class Main
                         target.Close()
                         response.Close()
                     Catch ex As Exception
+                        ' A failed download releases its partial file and leaves the row's colour
+                        ' as it was, so the next run fetches it again.
+                        If target IsNot Nothing Then target.Close()
+                        If response IsNot Nothing Then response.Close()
+                        failed = True
                         MessageBox.Show(ex.Message)
                     End Try
                 End If
                 ' Runs for every checked row, whether it was fetched now, skipped as present or
-                ' failed. The row is unchecked, and its colour decides whether the next run skips
-                ' it.
+                ' failed. The row is unchecked, and its colour, set unless it failed, decides
+                ' whether the next run skips it.
                 OnUiThread(Sub()
                     MainDataGridView(0, i).Value = False
                     ' The filter Tag is "Superseded" only after a superseded scan, catalogue list or
                     ' export.
-                    If FilterToolStripMenuItem.Tag Is "Superseded" Then
+                    If Not failed AndAlso FilterToolStripMenuItem.Tag Is "Superseded" Then
                         MainDataGridView.Rows(i).DefaultCellStyle.BackColor = Color.Orange
-                    Else
+                    ElseIf Not failed Then
                         MainDataGridView.Rows(i).DefaultCellStyle.BackColor = Color.LightGreen
                     End If
                 End Sub)

@@ -125,6 +125,44 @@ Public Class CatalogueTests
     End Sub
 
     <Fact>
+    Public Sub Download_BrokenOffReleasesTheFileAndIsFetchedAgain()
+        Repository.Dat("windows8.1.dat", "windows8.1-kb20-x64.msu", "x64", 100)
+        Gui.Messages.Clear()
+        Gui.Run(Sub()
+                    Gui.Main.Show()
+                    Dim folder = Repository.NewLocation()
+                    Gui.Main.Windows81X64ToolStripMenuItem.PerformClick()
+                    Using Repository.BreakingOff(100, 10)
+                        Gui.Main.ToolStripDownload.PerformClick()
+                        Gui.WaitFor(Function() Gui.Main.ToolStripLabel2.Text = "Ready")
+                    End Using
+                    Assert.Equal({Color.Empty}, Colours())
+                    Gui.Main.MainDataGridView(0, 0).Value = True
+                    Gui.Main.ToolStripDownload.PerformClick()
+                    Gui.WaitFor(Function() Gui.Main.ToolStripLabel2.Text = "Ready")
+                    Assert.Equal(100L, New FileInfo(Path.Combine(folder, "windows8.1-kb20-x64.msu")).Length)
+                    Assert.Equal({Color.LightGreen}, Colours())
+                End Sub)
+        Assert.Single(Gui.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub Download_LargerThanListedFillsTheBarWithoutAnError()
+        Repository.Dat("windows8.1.dat", "windows8.1-kb21-x64.msu", "x64", 10)
+        Repository.Write(Repository.Download & "windows8.1-kb21-x64.msu", New String("x"c, 20))
+        Gui.Messages.Clear()
+        Gui.Run(Sub()
+                    Gui.Main.Show()
+                    Dim folder = Repository.NewLocation()
+                    Gui.Main.Windows81X64ToolStripMenuItem.PerformClick()
+                    Gui.Main.ToolStripDownload.PerformClick()
+                    Gui.WaitFor(Function() Gui.Main.ToolStripLabel2.Text = "Ready")
+                    Assert.Equal(20L, New FileInfo(Path.Combine(folder, "windows8.1-kb21-x64.msu")).Length)
+                End Sub)
+        Assert.Empty(Gui.Messages)
+    End Sub
+
+    <Fact>
     Public Sub Download_CancelStopsAndDeletesThePartialFile()
         Gui.Run(Sub()
                     Dim partialFile = StartLargeDownload("windows8-kb7-x64.msu")

@@ -45,6 +45,46 @@ Friend Module Repository
         Return Directory.GetFiles(folder).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(n) n).ToArray()
     End Function
 
+    ''' <summary>
+    ''' Until disposed, the program's requests go to a proxy of the test instead, which answers each
+    ''' with a 200 of the given length, sends only the first bytes and closes the connection.
+    ''' </summary>
+    Friend Function BreakingOff(length As Integer, sent As Integer) As IDisposable
+        Return New BrokenConnections(length, sent)
+    End Function
+
+    Private Class BrokenConnections
+        Implements IDisposable
+        Private ReadOnly listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        Private ReadOnly previous As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
+
+        Friend Sub New(length As Integer, sent As Integer)
+            listener.Start()
+            Net.WebRequest.DefaultWebProxy = New Net.WebProxy("127.0.0.1", CType(listener.LocalEndpoint, Net.IPEndPoint).Port)
+            Call New Threading.Thread(Sub()
+                                          Try
+                                              Do
+                                                  Using client = listener.AcceptTcpClient(), stream = client.GetStream()
+                                                      Dim reader As New StreamReader(stream)
+                                                      While reader.ReadLine() <> ""
+                                                      End While
+                                                      Dim header = Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Content-Length: " & length & vbCrLf & "Connection: close" & vbCrLf & "Proxy-Connection: close" & vbCrLf & vbCrLf)
+                                                      stream.Write(header, 0, header.Length)
+                                                      stream.Write(New Byte(sent - 1) {}, 0, sent)
+                                                  End Using
+                                              Loop
+                                          Catch ex As Exception
+                                              ' Stopped by Dispose.
+                                          End Try
+                                      End Sub) With {.IsBackground = True}.Start()
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Net.WebRequest.DefaultWebProxy = previous
+            listener.Stop()
+        End Sub
+    End Class
+
     ''' <summary>A new empty download folder, set in the Main form as if browsed to.</summary>
     Friend Function NewLocation() As String
         Gui.Main.ToolStripLocation.Text = Folder()
