@@ -118,7 +118,7 @@ Public Class Updates
             Next
 
             For up As Integer = 0 To Update.DownloadContents.Count - 1
-                If (Update.DownloadContents(0).DownloadUrl.StartsWith("http://")) Then
+                If (Update.DownloadContents(up).DownloadUrl.StartsWith("http://")) Then
                     Counter += 1
                     Dim tmpDatum As Date
                     Dim tmpSizeLng As Long
@@ -136,7 +136,7 @@ Public Class Updates
                         tmpCategory = "Driver"
                     End If
 
-                    Dim tmpPath As String = Update.DownloadContents.Item(0).DownloadUrl
+                    Dim tmpPath As String = Update.DownloadContents.Item(up).DownloadUrl
 
                     tmpKbArticle = ""
                     If Update.KBArticleIDs.Count > 0 Then

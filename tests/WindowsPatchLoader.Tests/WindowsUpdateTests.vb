@@ -37,6 +37,15 @@ Public Class WindowsUpdateTests
     End Sub
 
     <Fact>
+    Public Sub WindowsUpdate_ListsEveryFileOfAnUpdate()
+        Dim folder = Catalogue.Write(), updates = Catalogue.Standard()
+        updates.Elements("Update").Last().Add(<Download>http://download.windowsupdate.com/m/netdriver-inf_0000000000000000000000000000000000000008.cab</Download>)
+        updates.Save(Path.Combine(folder, "catalogue.xml"))
+        Gui.Click(Function() Gui.Main.WindowsUpdateToolStripMenuItem)
+        Gui.Run(Sub() Assert.Equal({"Net Driver_netdriver_0000000000000000000000000000000000000007.cab", "Net Driver_netdriver-inf_0000000000000000000000000000000000000008.cab"}, Catalogue.Listed().Skip(3)))
+    End Sub
+
+    <Fact>
     Public Sub InstalledUpdates_ListsTheInstalledSoftware()
         Catalogue.Write()
         Gui.Click(Function() Gui.Main.InstalledUpdatesToolStripMenuItem)
