@@ -934,17 +934,17 @@ Public Class Main
     End Sub
 
     ''' <summary>
-    ''' Replaces the in-memory list with rows parsed from an exported CSV. Rows parsed before a bad
-    ''' line stay in the list and are still shown, because listing happens after the Try.
+    ''' Replaces the in-memory list with rows parsed from an exported CSV; a cancelled dialog keeps
+    ''' it. Rows parsed before a bad line stay in the list and are still shown, because listing
+    ''' happens after the Try.
     ''' </summary>
     Private Sub ImportUpdateListToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ImportUpdateListToolStripMenuItem.Click
-        Updates.UpdatesList = New List(Of Updates)
-
         Dim Datei As String()
         Dim openFile As New OpenFileDialog
         openFile.Multiselect = False
         openFile.Filter = "WPL UpdateList|*.csv|All files (*.*)|*.*"
         If openFile.ShowDialog = DialogResult.OK Then
+            Updates.UpdatesList = New List(Of Updates)
             Try
                 Datei = Split(My.Computer.FileSystem.ReadAllText(openFile.FileName), vbCrLf)
                 Dim header As String() = Split(Datei(1), ";")
