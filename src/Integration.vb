@@ -252,9 +252,8 @@ Public Class Integration
     Public Function FindItem(dgv As DataGridView, name As String) As Boolean
         Dim isExists = False
         For index As Integer = 0 To dgv.Rows.Count - 1
-            ' This is a substring test, so a path that is part of a longer listed path counts as
-            ' already present.
-            If dgv(1, index).Value.ToString.Contains(name) Then
+            ' Only the same path counts as already present.
+            If dgv(1, index).Value.ToString = name Then
                 Return True
             End If
         Next

@@ -965,7 +965,9 @@ Public Class Main
                         Dim Category As String = Trim(value(6))
                         Dim Filename As String = Trim(value(7))
                         Dim Url As String = Trim(value(8))
-                        Dim DiText As String = Trim(value(9))
+                        ' The description is the last field, so all fields from here on, with the
+                        ' semicolons between them, are its text.
+                        Dim DiText As String = Trim(String.Join(";", value, 9, value.Length - 10))
 
                         Updates.UpdatesList.Add(New Updates(Checked, Number, UpdateDate, UpdateType, KBArticle, SizeStr, SizeLng, Filename, Url, Category, DiText, "", Nothing))
                         ToolStripProgressBar1.Value = CInt(100.0 / Datei.Length * i)

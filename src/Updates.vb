@@ -423,9 +423,9 @@ Public Class Updates
                 Return mysize & " Bytes"
             Case 1024 To 1048575 ' 1048575
                 Return Format(mysize / 1024, "###0.00") & " KB"
-            Case 1048576 To 1043741824 '1043741824
+            Case 1048576 To 1073741823 ' 1073741823
                 Return Format(mysize / 1048576, "###0.00") & " MB"
-            Case Is > 1043741824
+            Case Is > 1073741823
                 Return Format(mysize / 1073741824, "###0.00") & " GB"
             Case Else
                 Return "0 bytes"
@@ -515,7 +515,7 @@ Public Class Updates
                 counter += 1
                 Main.MainDataGridView.Rows.Add(tmpline.Checked, counter, tmpline.Datum.ToString("yyyy/MM/dd"), tmpline.UpdateType, tmpline.KBArticle, tmpline.SizeStr, tmpline.SizeLng, tmpline.Name, tmpline.Url, tmpline.Category, tmpline.Text, tmpline.UpdateID, tmpline.SupersededList)
             ElseIf (category = "SearchTool") Then
-                If (tmpline.Name.Contains(Main.SearchToolStripTextBox.Text.ToLower)) Then
+                If (tmpline.Name.ToLower.Contains(Main.SearchToolStripTextBox.Text.ToLower)) Then
                     counter += 1
                     Main.MainDataGridView.Rows.Add(True, counter, tmpline.Datum.ToString("yyyy/MM/dd"), tmpline.UpdateType, tmpline.KBArticle, tmpline.SizeStr, tmpline.SizeLng, tmpline.Name, tmpline.Url, tmpline.Category, tmpline.Text, tmpline.UpdateID, tmpline.SupersededList)
                 End If
