@@ -6,16 +6,26 @@ Public Class CatalogueTests
         Repository.Dat("windows7.dat", "windows6.1-kb1-x86.msu", "x86", 10, "windows6.1-kb2-x64.msu", "x64", 300000,
                        "windows6.1-kb3-x64.cab", "x64", 20, "windows6.1-kb4-x64.exe", "x64", 30)
         Repository.Write(Repository.Download & "windows6.1-kb4-x64.exe", "short")
+        Return List(Gui.Main.Windows7X64ToolStripMenuItem)
+    End Function
+
+    ''' <summary>Lists the catalogue of the menu item into a new download folder and returns the folder.</summary>
+    Private Shared Function List(item As ToolStripMenuItem) As String
         Gui.Main.Show()
         Dim folder = Repository.NewLocation()
-        Gui.Main.Windows7X64ToolStripMenuItem.PerformClick()
+        item.PerformClick()
         Return folder
     End Function
 
-    Private Shared Function Download() As String
-        Dim folder = ListWindows7()
+    ''' <summary>Downloads the checked rows and waits until the status label says "Ready" again.</summary>
+    Private Shared Sub DownloadChecked()
         Gui.Main.ToolStripDownload.PerformClick()
         Gui.WaitFor(Function() Gui.Main.ToolStripLabel2.Text = "Ready")
+    End Sub
+
+    Private Shared Function Download() As String
+        Dim folder = ListWindows7()
+        DownloadChecked()
         Return folder
     End Function
 
@@ -26,9 +36,7 @@ Public Class CatalogueTests
     ''' <summary>Lists one 40 MB Windows 8 x64 update, starts its download and returns its file once written to.</summary>
     Private Shared Function StartLargeDownload(name As String) As String
         Repository.Dat("windows8.dat", name, "x64", 40000000)
-        Gui.Main.Show()
-        Dim partialFile = Path.Combine(Repository.NewLocation(), name)
-        Gui.Main.Windows8X64ToolStripMenuItem.PerformClick()
+        Dim partialFile = Path.Combine(List(Gui.Main.Windows8X64ToolStripMenuItem), name)
         Gui.Main.ToolStripDownload.PerformClick()
         Gui.WaitFor(Function() File.Exists(partialFile) AndAlso Gui.Main.ToolStripProgressBar1.Value > 0)
         Return partialFile
@@ -99,11 +107,8 @@ Public Class CatalogueTests
     Public Sub Download_InSupersededModeColoursTheRowsOrange()
         Repository.Dat("windows7s.dat", "windows6.1-kb5-x86.msu", "x86", 10, "windows6.1-kb6-x64.msu", "x64", 20)
         Gui.Run(Sub()
-                    Gui.Main.Show()
-                    Repository.NewLocation()
-                    Gui.Main.Win7SupersededToolStripMenuItem.PerformClick()
-                    Gui.Main.ToolStripDownload.PerformClick()
-                    Gui.WaitFor(Function() Gui.Main.ToolStripLabel2.Text = "Ready")
+                    List(Gui.Main.Win7SupersededToolStripMenuItem)
+                    DownloadChecked()
                     Assert.Equal({Color.Orange, Color.Orange}, Colours())
                 End Sub)
     End Sub
@@ -114,11 +119,8 @@ Public Class CatalogueTests
         File.Delete(Repository.Served(Repository.Download & "windows6.0-kb9-x86.msu"))
         Gui.Messages.Clear()
         Gui.Run(Sub()
-                    Gui.Main.Show()
-                    Dim folder = Repository.NewLocation()
-                    Gui.Main.WindowsVistaX86allToolStripMenuItem.PerformClick()
-                    Gui.Main.ToolStripDownload.PerformClick()
-                    Gui.WaitFor(Function() Gui.Main.ToolStripLabel2.Text = "Ready")
+                    Dim folder = List(Gui.Main.WindowsVistaX86allToolStripMenuItem)
+                    DownloadChecked()
                     Assert.Equal({"windows6.0-kb10-x86.msu"}, Repository.Names(folder))
                 End Sub)
         Assert.Contains("(404) Not Found", Assert.Single(Gui.Messages))
@@ -129,17 +131,13 @@ Public Class CatalogueTests
         Repository.Dat("windows8.1.dat", "windows8.1-kb20-x64.msu", "x64", 100)
         Gui.Messages.Clear()
         Gui.Run(Sub()
-                    Gui.Main.Show()
-                    Dim folder = Repository.NewLocation()
-                    Gui.Main.Windows81X64ToolStripMenuItem.PerformClick()
+                    Dim folder = List(Gui.Main.Windows81X64ToolStripMenuItem)
                     Using Repository.BreakingOff(100, 10)
-                        Gui.Main.ToolStripDownload.PerformClick()
-                        Gui.WaitFor(Function() Gui.Main.ToolStripLabel2.Text = "Ready")
+                        DownloadChecked()
                     End Using
                     Assert.Equal({Color.Empty}, Colours())
                     Gui.Main.MainDataGridView(0, 0).Value = True
-                    Gui.Main.ToolStripDownload.PerformClick()
-                    Gui.WaitFor(Function() Gui.Main.ToolStripLabel2.Text = "Ready")
+                    DownloadChecked()
                     Assert.Equal(100L, New FileInfo(Path.Combine(folder, "windows8.1-kb20-x64.msu")).Length)
                     Assert.Equal({Color.LightGreen}, Colours())
                 End Sub)
@@ -152,11 +150,8 @@ Public Class CatalogueTests
         Repository.Write(Repository.Download & "windows8.1-kb21-x64.msu", New String("x"c, 20))
         Gui.Messages.Clear()
         Gui.Run(Sub()
-                    Gui.Main.Show()
-                    Dim folder = Repository.NewLocation()
-                    Gui.Main.Windows81X64ToolStripMenuItem.PerformClick()
-                    Gui.Main.ToolStripDownload.PerformClick()
-                    Gui.WaitFor(Function() Gui.Main.ToolStripLabel2.Text = "Ready")
+                    Dim folder = List(Gui.Main.Windows81X64ToolStripMenuItem)
+                    DownloadChecked()
                     Assert.Equal(20L, New FileInfo(Path.Combine(folder, "windows8.1-kb21-x64.msu")).Length)
                 End Sub)
         Assert.Empty(Gui.Messages)
