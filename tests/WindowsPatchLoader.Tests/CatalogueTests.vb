@@ -6,11 +6,11 @@ Public Class CatalogueTests
         Repository.Dat("windows7.dat", "windows6.1-kb1-x86.msu", "x86", 10, "windows6.1-kb2-x64.msu", "x64", 300000,
                        "windows6.1-kb3-x64.cab", "x64", 20, "windows6.1-kb4-x64.exe", "x64", 30)
         Repository.Write(Repository.Download & "windows6.1-kb4-x64.exe", "short")
-        Return List(Gui.Main.Windows7X64ToolStripMenuItem)
+        Return ListIntoNewFolder(Gui.Main.Windows7X64ToolStripMenuItem)
     End Function
 
     ''' <summary>Lists the catalogue of the menu item into a new download folder and returns the folder.</summary>
-    Private Shared Function List(item As ToolStripMenuItem) As String
+    Private Shared Function ListIntoNewFolder(item As ToolStripMenuItem) As String
         Gui.Main.Show()
         Dim folder = Repository.NewLocation()
         item.PerformClick()
@@ -36,7 +36,7 @@ Public Class CatalogueTests
     ''' <summary>Lists one 40 MB Windows 8 x64 update, starts its download and returns its file once written to.</summary>
     Private Shared Function StartLargeDownload(name As String) As String
         Repository.Dat("windows8.dat", name, "x64", 40000000)
-        Dim partialFile = Path.Combine(List(Gui.Main.Windows8X64ToolStripMenuItem), name)
+        Dim partialFile = Path.Combine(ListIntoNewFolder(Gui.Main.Windows8X64ToolStripMenuItem), name)
         Gui.Main.ToolStripDownload.PerformClick()
         Gui.WaitFor(Function() File.Exists(partialFile) AndAlso Gui.Main.ToolStripProgressBar1.Value > 0)
         Return partialFile
@@ -107,7 +107,7 @@ Public Class CatalogueTests
     Public Sub Download_InSupersededModeColoursTheRowsOrange()
         Repository.Dat("windows7s.dat", "windows6.1-kb5-x86.msu", "x86", 10, "windows6.1-kb6-x64.msu", "x64", 20)
         Gui.Run(Sub()
-                    List(Gui.Main.Win7SupersededToolStripMenuItem)
+                    ListIntoNewFolder(Gui.Main.Win7SupersededToolStripMenuItem)
                     DownloadChecked()
                     Assert.Equal({Color.Orange, Color.Orange}, Colours())
                 End Sub)
@@ -119,7 +119,7 @@ Public Class CatalogueTests
         File.Delete(Repository.Served(Repository.Download & "windows6.0-kb9-x86.msu"))
         Gui.Messages.Clear()
         Gui.Run(Sub()
-                    Dim folder = List(Gui.Main.WindowsVistaX86allToolStripMenuItem)
+                    Dim folder = ListIntoNewFolder(Gui.Main.WindowsVistaX86allToolStripMenuItem)
                     DownloadChecked()
                     Assert.Equal({"windows6.0-kb10-x86.msu"}, Repository.Names(folder))
                 End Sub)
@@ -131,7 +131,7 @@ Public Class CatalogueTests
         Repository.Dat("windows8.1.dat", "windows8.1-kb20-x64.msu", "x64", 100)
         Gui.Messages.Clear()
         Gui.Run(Sub()
-                    Dim folder = List(Gui.Main.Windows81X64ToolStripMenuItem)
+                    Dim folder = ListIntoNewFolder(Gui.Main.Windows81X64ToolStripMenuItem)
                     Using Repository.BreakingOff(100, 10)
                         DownloadChecked()
                     End Using
@@ -150,7 +150,7 @@ Public Class CatalogueTests
         Repository.Write(Repository.Download & "windows8.1-kb21-x64.msu", New String("x"c, 20))
         Gui.Messages.Clear()
         Gui.Run(Sub()
-                    Dim folder = List(Gui.Main.Windows81X64ToolStripMenuItem)
+                    Dim folder = ListIntoNewFolder(Gui.Main.Windows81X64ToolStripMenuItem)
                     DownloadChecked()
                     Assert.Equal(20L, New FileInfo(Path.Combine(folder, "windows8.1-kb21-x64.msu")).Length)
                 End Sub)
