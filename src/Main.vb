@@ -390,7 +390,7 @@ Public Class Main
         PatchList("Windows 8", "all", "Superseded")
     End Sub
 
-    Private Sub Windows7X86ToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Windows7X86ToolStripMenuItem.Click
+    Private Sub Windows7X86ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Windows7X86ToolStripMenuItem.Click
         PatchList("Windows 7", "x86")
     End Sub
 
@@ -572,7 +572,7 @@ Public Class Main
     ''' On right-click over a cell, attaches the context menu and sets the item captions to match
     ''' the check state of that row.
     ''' </summary>
-    Private Sub DataGridView1_MouseDown(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles MainDataGridView.MouseDown
+    Private Sub MainDataGridView_MouseDown(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles MainDataGridView.MouseDown
 
         If e.Button = Windows.Forms.MouseButtons.Right Then
             Dim hti As DataGridView.HitTestInfo = MainDataGridView.HitTest(e.X, e.Y)
@@ -604,7 +604,7 @@ Public Class Main
     ''' Column 0 is the check box. Rows are created read-only, so the value is toggled here by hand
     ''' rather than by the grid.
     ''' </summary>
-    Private Sub DataGridView1_CellContentClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles MainDataGridView.CellContentClick
+    Private Sub MainDataGridView_CellContentClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles MainDataGridView.CellContentClick
         If e.ColumnIndex = 0 Then
             If CBool(MainDataGridView(e.ColumnIndex, e.RowIndex).Value) = True Then
                 MainDataGridView(e.ColumnIndex, e.RowIndex).Value = False
@@ -618,7 +618,7 @@ Public Class Main
     ''' <summary>
     ''' RowIndex -1 is the header row, which has no check value.
     ''' </summary>
-    Private Sub DataGridView1_CellDoubleClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles MainDataGridView.CellDoubleClick
+    Private Sub MainDataGridView_CellDoubleClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles MainDataGridView.CellDoubleClick
         If e.RowIndex <> -1 Then
             If CBool(MainDataGridView(0, e.RowIndex).Value) = True Then
                 MainDataGridView(0, e.RowIndex).Value = False
@@ -632,7 +632,7 @@ Public Class Main
     ''' <summary>
     ''' Column 10 holds the description text, shown as a tooltip on every cell of the row.
     ''' </summary>
-    Private Sub DataGridView1_CellFormatting(sender As System.Object, e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles MainDataGridView.CellFormatting
+    Private Sub MainDataGridView_CellFormatting(sender As System.Object, e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles MainDataGridView.CellFormatting
         If Me.MainDataGridView(10, e.RowIndex).Value IsNot Nothing Then
             MainDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).ToolTipText = MainDataGridView(10, e.RowIndex).Value.ToString
         End If
@@ -642,7 +642,7 @@ Public Class Main
     ''' Column 5 shows the size as text and column 6 holds it in bytes. Sorting on column 6 orders
     ''' sizes numerically, so "9 MB" comes before "10 MB".
     ''' </summary>
-    Private Sub DataGridView1_ColumnHeaderMouseClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles MainDataGridView.ColumnHeaderMouseClick
+    Private Sub MainDataGridView_ColumnHeaderMouseClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles MainDataGridView.ColumnHeaderMouseClick
         If e.ColumnIndex = 5 AndAlso e.Button = Windows.Forms.MouseButtons.Left Then
             If MainDataGridView.SortedColumn Is MainDataGridView.Columns(6) Then
                 If (MainDataGridView.SortOrder = SortOrder.Ascending) Then
@@ -664,7 +664,7 @@ Public Class Main
         Updates.CategorizeUpdates()
     End Sub
 
-    Private Sub CleanUpToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles ToolsCleanUpToolStripMenuItem.Click
+    Private Sub ToolsCleanUpToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ToolsCleanUpToolStripMenuItem.Click
         Updates.CleanupUpdates()
     End Sub
 
@@ -696,7 +696,7 @@ Public Class Main
     ''' WindowsPatchLoader\nvidia beside it. The bundled 7za.exe is rewritten into Temp on every
     ''' run.
     ''' </summary>
-    Private Sub NVidiaDriverToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ToolsNVidiaDriverToolStripMenuItem.Click
+    Private Sub ToolsNVidiaDriverToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ToolsNVidiaDriverToolStripMenuItem.Click
         Dim myargs As String
         Dim myfile As String
         Dim resultpath As String
@@ -755,7 +755,7 @@ Public Class Main
     ''' Pulls the Windows*.cab files out of each selected MSU. Output goes under the folder of the
     ''' first selected file, because FileName returns the first selection.
     ''' </summary>
-    Private Sub MSUCABToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ToolsMSUCABToolStripMenuItem.Click
+    Private Sub ToolsMSUCABToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ToolsMSUCABToolStripMenuItem.Click
         MenuManagement(False, "Please Wait... extracting files")
         Dim myargs As String
         Dim resultpath As String
@@ -793,7 +793,7 @@ Public Class Main
     ''' <summary>
     ''' Same scheme as the Nvidia tool, but it keeps only Windows*.cab entries from the package.
     ''' </summary>
-    Private Sub EXECABToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ToolsEXECABToolStripMenuItem.Click
+    Private Sub ToolsEXECABToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ToolsEXECABToolStripMenuItem.Click
         Dim myargs As String
         Dim myfile As String
         Dim resultpath As String
