@@ -312,7 +312,7 @@ Public Class Main
         UpdateScan.ShowDialog()
         FilterToolStripMenuItem.Tag = ""
         Updates.ListUpdates("All Updates", "")
-        Updates.ContextMenu()
+        Updates.CategoryMenu()
 
         ToolStripLabel2.Text = "Ready"
 
@@ -326,7 +326,7 @@ Public Class Main
         UpdateScan.ShowDialog()
         FilterToolStripMenuItem.Tag = ""
         Updates.ListUpdates("All Updates", "")
-        Updates.ContextMenu()
+        Updates.CategoryMenu()
 
         ToolStripLabel2.Text = "Ready"
 
@@ -342,7 +342,7 @@ Public Class Main
         FilterToolStripMenuItem.Tag = "Superseded"
         Updates.SupersededUpdates("")
         Updates.ListUpdates("All Updates", "")
-        Updates.ContextMenu()
+        Updates.CategoryMenu()
 
         ToolStripLabel2.Text = "Ready"
 
@@ -362,7 +362,7 @@ Public Class Main
         ' rows.
         FilterToolStripMenuItem.Tag = param
         Updates.ListUpdates("All Updates", "")
-        Updates.ContextMenu()
+        Updates.CategoryMenu()
 
     End Sub
 
@@ -981,7 +981,7 @@ Public Class Main
             End Try
 
             Updates.ListUpdates("All Updates", "")
-            Updates.ContextMenu()
+            Updates.CategoryMenu()
             ToolStripProgressBar1.Value = 0
         End If
     End Sub

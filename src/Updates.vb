@@ -443,7 +443,7 @@ Public Class Updates
         End If
     End Sub
 
-    Public Shared Sub ContextMenu()
+    Public Shared Sub CategoryMenu()
         For i As Integer = 0 To Main.CategoryToolStripMenuItem.DropDownItems.Count - 1
             Main.CategoryToolStripMenuItem.DropDownItems.RemoveAt(0)
         Next
