@@ -250,7 +250,6 @@ Public Class Integration
     End Sub
 
     Public Function FindItem(dgv As DataGridView, name As String) As Boolean
-        Dim isExists = False
         For index As Integer = 0 To dgv.Rows.Count - 1
             ' Only the same path counts as already present.
             If dgv(1, index).Value.ToString = name Then
@@ -258,7 +257,7 @@ Public Class Integration
             End If
         Next
 
-        Return isExists
+        Return False
     End Function
 
     Private Sub RemoveFiles(dgv As DataGridView)
@@ -370,7 +369,6 @@ Public Class Integration
     Private Sub Prepare()
         Dim item As System.IO.DirectoryInfo
 
-        Dim Process As New Process
         Dim prepareFile As String
 
         Try

@@ -123,7 +123,6 @@ Public Class Updates
                     Dim tmpDatum As Date
                     Dim tmpSizeLng As Long
                     Dim tmpName As String
-                    Dim tmpUrl As String
                     Dim tmpCategory As String
                     Dim tmpText As String
                     Dim tmpUpdatetype As String
