@@ -13,7 +13,7 @@ Public Class Main
     ''' is present and registered.
     ''' </summary>
     Private Sub Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ToolStripLocation.Text = My.Computer.FileSystem.CurrentDirectory.ToString()
+        ToolStripLocation.Text = My.Computer.FileSystem.CurrentDirectory
 
 
         Dim wu As New WUApiLib.UpdateSession

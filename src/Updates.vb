@@ -166,9 +166,9 @@ Public Class Updates
         For Each tmpLine As Updates In UpdatesList
             If Not tmpLine.SupersededList Is Nothing AndAlso tmpLine.SupersededList.Count > 0 Then
                 For Each tmp In tmpLine.SupersededList
-                    Dim tmpValue As String = tmpLine.KBArticle.ToString + ";" + tmp.ToString
-                    If Not tmpSupersedesList2.Contains(tmp.ToString) Then
-                        tmpSupersedesList2.Add(tmp.ToString)
+                    Dim tmpValue As String = tmpLine.KBArticle + ";" + tmp
+                    If Not tmpSupersedesList2.Contains(tmp) Then
+                        tmpSupersedesList2.Add(tmp)
                         SortSupersedesList.Add(tmpValue)
                     End If
                 Next
@@ -183,7 +183,7 @@ Public Class Updates
             For Each tmpUpdatesList In UpdatesList
                 ' UpdateID + Datum
 
-                If tmpUpdatesList.UpdateID.ToString = Split(tmpSortSupersedesList.ToString, ";")(1) Then
+                If tmpUpdatesList.UpdateID = Split(tmpSortSupersedesList, ";")(1) Then
                     If Not SupersedesList.Contains(tmpUpdatesList) Then
                         SupersedesList.Add(tmpUpdatesList)
                     End If
@@ -192,7 +192,7 @@ Public Class Updates
                     For Each tmpline As Updates In UpdatesList
                         If Not tmpline.SupersededList Is Nothing AndAlso tmpline.SupersededList.Count > 0 Then
                             For Each tmp In tmpline.SupersededList
-                                If (tmp.ToString = Split(tmpSortSupersedesList.ToString, ";")(1)) Then
+                                If (tmp = Split(tmpSortSupersedesList, ";")(1)) Then
                                     If (Not str2.Contains(Chr(9) & tmpline.Text & " (" & tmpline.Datum.ToString("yyyy/MM/dd") & ")")) Then
                                         str2 = str2 & vbCrLf & Chr(9) & tmpline.Text & " (" & tmpline.Datum.ToString("yyyy/MM/dd") & ")"
                                     End If
@@ -296,16 +296,16 @@ Public Class Updates
         Counter = 0
         Array.Sort(patches)
         For i As Integer = 0 To patches.Length - 1
-            If patches(i).ToString <> "" Then
+            If patches(i) <> "" Then
                 ' intid & ";" & datum & ";" & processor & ";" & typ & ";" & name & ";" & url & ";" & size
-                Dim intid As Integer = Split(patches(i).ToString, ";")(0)
-                Dim intupdate As Integer = Split(patches(i).ToString, ";")(1)
-                Dim datum As String = Split(patches(i).ToString, ";")(0) & "/" & Split(patches(i).ToString, ";")(1)
-                Dim processor As String = Split(patches(i).ToString, ";")(2)
-                Dim typ As String = Split(patches(i).ToString, ";")(3)
-                Dim name As String = Split(patches(i).ToString, ";")(4)
-                Dim url As String = Split(patches(i).ToString, ";")(5)
-                Dim size As Long = CLng(Split(patches(i).ToString, ";")(6))
+                Dim intid As Integer = Split(patches(i), ";")(0)
+                Dim intupdate As Integer = Split(patches(i), ";")(1)
+                Dim datum As String = Split(patches(i), ";")(0) & "/" & Split(patches(i), ";")(1)
+                Dim processor As String = Split(patches(i), ";")(2)
+                Dim typ As String = Split(patches(i), ";")(3)
+                Dim name As String = Split(patches(i), ";")(4)
+                Dim url As String = Split(patches(i), ";")(5)
+                Dim size As Long = CLng(Split(patches(i), ";")(6))
 
                 Select Case typ
                     Case "svpk"
@@ -533,7 +533,7 @@ Public Class Updates
 
         If (category = "Downloaded Updates") Then
             If (My.Computer.FileSystem.DirectoryExists(Main.ToolStripLocation.Text)) Then
-                Dim MyDirectoryContent As ReadOnlyCollection(Of String) = My.Computer.FileSystem.GetFiles(Main.ToolStripLocation.Text.ToString, FileIO.SearchOption.SearchTopLevelOnly, New String() {"*.*"})
+                Dim MyDirectoryContent As ReadOnlyCollection(Of String) = My.Computer.FileSystem.GetFiles(Main.ToolStripLocation.Text, FileIO.SearchOption.SearchTopLevelOnly, New String() {"*.*"})
                 For a As Integer = 0 To MyDirectoryContent.Count - 1
                     Dim CurrentFile As FileInfo = My.Computer.FileSystem.GetFileInfo(MyDirectoryContent.Item(a))
                     For Each tmpline In UpdatesList
@@ -549,7 +549,7 @@ Public Class Updates
             End If
         ElseIf (category = "Broken Updates") Then
             If (My.Computer.FileSystem.DirectoryExists(Main.ToolStripLocation.Text)) Then
-                Dim MyDirectoryContent As ReadOnlyCollection(Of String) = My.Computer.FileSystem.GetFiles(Main.ToolStripLocation.Text.ToString, FileIO.SearchOption.SearchTopLevelOnly, New String() {"*.*"})
+                Dim MyDirectoryContent As ReadOnlyCollection(Of String) = My.Computer.FileSystem.GetFiles(Main.ToolStripLocation.Text, FileIO.SearchOption.SearchTopLevelOnly, New String() {"*.*"})
                 For a As Integer = 0 To MyDirectoryContent.Count - 1
                     Dim CurrentFile As FileInfo = My.Computer.FileSystem.GetFileInfo(MyDirectoryContent.Item(a))
                     For Each tmpline In UpdatesList
@@ -575,7 +575,7 @@ Public Class Updates
 
     Private Shared Sub GetFileList(Optional ByVal param As String = "")
         If My.Computer.FileSystem.DirectoryExists(Main.ToolStripLocation.Text) Then
-            Dim MyDirectoryContent As ReadOnlyCollection(Of String) = My.Computer.FileSystem.GetFiles(Main.ToolStripLocation.Text.ToString, FileIO.SearchOption.SearchTopLevelOnly, New String() {"*.*"})
+            Dim MyDirectoryContent As ReadOnlyCollection(Of String) = My.Computer.FileSystem.GetFiles(Main.ToolStripLocation.Text, FileIO.SearchOption.SearchTopLevelOnly, New String() {"*.*"})
             For a As Integer = 0 To MyDirectoryContent.Count - 1
                 Dim CurrentFile As FileInfo = My.Computer.FileSystem.GetFileInfo(MyDirectoryContent.Item(a))
                 For b As Integer = 0 To Main.MainDataGridView.Rows.Count - 1
