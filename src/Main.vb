@@ -948,7 +948,7 @@ Public Class Main
             Try
                 Datei = Split(My.Computer.FileSystem.ReadAllText(openFile.FileName), vbCrLf)
                 Dim header As String() = Split(Datei(1), ";")
-                Dim dateheadre As Date = header(1)
+                Dim dateheader As Date = header(1)
                 Dim i As Integer
                 For i = 4 To Datei.Length - 1
                     If Datei(i) <> "" Then
@@ -967,14 +967,14 @@ Public Class Main
                         Dim Url As String = Trim(value(8))
                         ' The description is the last field, so all fields from here on, with the
                         ' semicolons between them, are its text.
-                        Dim DiText As String = Trim(String.Join(";", value, 9, value.Length - 10))
+                        Dim Description As String = Trim(String.Join(";", value, 9, value.Length - 10))
 
-                        Updates.UpdatesList.Add(New Updates(Checked, Number, UpdateDate, UpdateType, KBArticle, SizeStr, SizeLng, Filename, Url, Category, DiText, "", Nothing))
+                        Updates.UpdatesList.Add(New Updates(Checked, Number, UpdateDate, UpdateType, KBArticle, SizeStr, SizeLng, Filename, Url, Category, Description, "", Nothing))
                         ToolStripProgressBar1.Value = CInt(100.0 / Datei.Length * i)
 
                     End If
                 Next
-                ToolStripLabel2.Text = "Repository updated: " & dateheadre
+                ToolStripLabel2.Text = "Repository updated: " & dateheader
 
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
