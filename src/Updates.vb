@@ -193,8 +193,8 @@ Public Class Updates
                         If Not tmpline.SupersededList Is Nothing AndAlso tmpline.SupersededList.Count > 0 Then
                             For Each tmp In tmpline.SupersededList
                                 If (tmp = Split(tmpSortSupersedesList, ";")(1)) Then
-                                    If (Not str2.Contains(Chr(9) & tmpline.Text & " (" & tmpline.Datum.ToString("yyyy/MM/dd") & ")")) Then
-                                        str2 = str2 & vbCrLf & Chr(9) & tmpline.Text & " (" & tmpline.Datum.ToString("yyyy/MM/dd") & ")"
+                                    If (Not str2.Contains(vbTab & tmpline.Text & " (" & tmpline.Datum.ToString("yyyy/MM/dd") & ")")) Then
+                                        str2 = str2 & vbCrLf & vbTab & tmpline.Text & " (" & tmpline.Datum.ToString("yyyy/MM/dd") & ")"
                                     End If
                                 End If
                             Next
@@ -214,8 +214,8 @@ Public Class Updates
                 For Each tmp In tmpSupersedesList.SupersededList
                     For Each tmpline As Updates In UpdatesList
                         If tmpline.UpdateID = tmp Then
-                            If (Not str4.Contains(Chr(9) & tmpline.Text & " (" & tmpline.Datum.ToString("yyyy/MM/dd") & ")")) Then
-                                str4 = str4 & vbCrLf & Chr(9) & tmpline.Text & " (" & tmpline.Datum.ToString("yyyy/MM/dd") & ")"
+                            If (Not str4.Contains(vbTab & tmpline.Text & " (" & tmpline.Datum.ToString("yyyy/MM/dd") & ")")) Then
+                                str4 = str4 & vbCrLf & vbTab & tmpline.Text & " (" & tmpline.Datum.ToString("yyyy/MM/dd") & ")"
                             End If
                         End If
                     Next
@@ -607,7 +607,7 @@ Public Class Updates
                         Continue For
                     End If
                     If Main.MainDataGridView.Item(7, i).Value.ToString.ToUpper.Contains(tmp.ToUpper) Then
-                        Main.MainDataGridView.Item(0, i).Value = Not True
+                        Main.MainDataGridView.Item(0, i).Value = False
                         Main.MainDataGridView.Rows(i).DefaultCellStyle.BackColor = Color.LightGray
                     End If
                 Next
